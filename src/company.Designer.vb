@@ -1,0 +1,64 @@
+Partial Class company
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents aff29 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp29 As System.Windows.Forms.Label
+    Friend WithEvents aff28 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp28 As System.Windows.Forms.Label
+    Friend WithEvents aff27 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp27 As System.Windows.Forms.Label
+    Friend WithEvents aff26 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp26 As System.Windows.Forms.Label
+    Friend WithEvents aff25 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp25 As System.Windows.Forms.Label
+    Friend WithEvents aff24 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp24 As System.Windows.Forms.Label
+    Friend WithEvents aff23 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp23 As System.Windows.Forms.Label
+    Friend WithEvents aff22 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp22 As System.Windows.Forms.Label
+    Friend WithEvents aff21 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp21 As System.Windows.Forms.Label
+    Friend WithEvents aff20 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp20 As System.Windows.Forms.Label
+    Friend WithEvents aff19 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp19 As System.Windows.Forms.Label
+    Friend WithEvents aff18 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp18 As System.Windows.Forms.Label
+    Friend WithEvents aff17 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp17 As System.Windows.Forms.Label
+    Friend WithEvents aff16 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp16 As System.Windows.Forms.Label
+    Friend WithEvents aff15 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp15 As System.Windows.Forms.Label
+    Friend WithEvents aff14 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp14 As System.Windows.Forms.Label
+    Friend WithEvents aff13 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp13 As System.Windows.Forms.Label
+    Friend WithEvents aff12 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp12 As System.Windows.Forms.Label
+    Friend WithEvents aff11 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp11 As System.Windows.Forms.Label
+    Friend WithEvents aff10 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp10 As System.Windows.Forms.Label
+    Friend WithEvents aff9 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp9 As System.Windows.Forms.Label
+    Friend WithEvents aff8 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp8 As System.Windows.Forms.Label
+    Friend WithEvents aff7 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp7 As System.Windows.Forms.Label
+    Friend WithEvents aff6 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp6 As System.Windows.Forms.Label
+    Friend WithEvents aff5 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp5 As System.Windows.Forms.Label
+    Friend WithEvents aff4 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp4 As System.Windows.Forms.Label
+    Friend WithEvents aff3 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp3 As System.Windows.Forms.Label
+    Friend WithEvents aff2 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp2 As System.Windows.Forms.Label
+    Friend WithEvents aff1 As System.Windows.Forms.HScrollBar
+    Friend WithEvents lblcomp1 As System.Windows.Forms.Label
+    Friend WithEvents lblCompany_Assets As System.Windows.Forms.Label
+
+End Class

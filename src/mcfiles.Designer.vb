@@ -1,0 +1,50 @@
+Partial Class mcfiles
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtDIR7 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFileName7 As System.Windows.Forms.TextBox
+    Friend WithEvents btnAddinfo6 As System.Windows.Forms.Button
+    Friend WithEvents btnCompressed6 As System.Windows.Forms.Button
+    Friend WithEvents btnEncrypted6 As System.Windows.Forms.Button
+    Friend WithEvents txtSize6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDIR6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFileName6 As System.Windows.Forms.TextBox
+    Friend WithEvents btnEncrypted5 As System.Windows.Forms.Button
+    Friend WithEvents btnAddinfo5 As System.Windows.Forms.Button
+    Friend WithEvents txtSize5 As System.Windows.Forms.TextBox
+    Friend WithEvents btnEncrypted4 As System.Windows.Forms.Button
+    Friend WithEvents txtSize4 As System.Windows.Forms.TextBox
+    Friend WithEvents btnEncrypted3 As System.Windows.Forms.Button
+    Friend WithEvents btnCompressed5 As System.Windows.Forms.Button
+    Friend WithEvents txtDIR5 As System.Windows.Forms.TextBox
+    Friend WithEvents btnCompressed4 As System.Windows.Forms.Button
+    Friend WithEvents txtSize3 As System.Windows.Forms.TextBox
+    Friend WithEvents btnAddinfo4 As System.Windows.Forms.Button
+    Friend WithEvents txtFileName5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDIR4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFileName4 As System.Windows.Forms.TextBox
+    Friend WithEvents btnCompressed3 As System.Windows.Forms.Button
+    Friend WithEvents txtDIR3 As System.Windows.Forms.TextBox
+    Friend WithEvents btnAddinfo3 As System.Windows.Forms.Button
+    Friend WithEvents txtFileName3 As System.Windows.Forms.TextBox
+    Friend WithEvents btnAddinfo2 As System.Windows.Forms.Button
+    Friend WithEvents btnCompressed2 As System.Windows.Forms.Button
+    Friend WithEvents btnEncrypted2 As System.Windows.Forms.Button
+    Friend WithEvents txtSize2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDIR2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFileName2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents btnAddinfo1 As System.Windows.Forms.Button
+    Friend WithEvents btnCompressed1 As System.Windows.Forms.Button
+    Friend WithEvents btnEncrypted1 As System.Windows.Forms.Button
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents txtFileName1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSize1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtDIR1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblPool_Label As System.Windows.Forms.Label
+    Friend WithEvents File_Data_Panel As System.Windows.Forms.Panel
+    Friend WithEvents txtFile_Data As System.Windows.Forms.TextBox
+    Friend WithEvents lstPool_Files As System.Windows.Forms.ListBox
+End Class
