@@ -211,7 +211,7 @@ Public Class agent
             ElseIf Microsoft.VisualBasic.Len(txtAgent_EMail.Text) < 4 Then
                 Message_Prompt("The Agents E-mail Address is too short", False, 1, False, True)
                 Exit Function
-            ElseIf IS_Email_Unique(txtAgent_EMail.Text) = False Then
+            ElseIf IS_Email_Unique(txtAgent_EMail.Text & "@daemon.net") = False Then
                 Message_Prompt("The E-mail address is already in use", False, 1, False, True)
                 Exit Function
             End If
@@ -273,7 +273,7 @@ Public Class agent
             intData_People_Records = intData_People_Records + 1
             intData_People_Actual_Records = intData_People_Actual_Records + 1
             Data_People(idxData_People).strName = txtAgent_Name.Text
-            Data_People(idxData_People).intPicture_File = idxPerson_Image - 1
+            Data_People(idxData_People).intPicture_File = Array.IndexOf(Photo_People, picCharacter1.Image)
             Data_People(idxData_People).strLocation = lstAgent_Location.Text
             Data_People(idxData_People).strAccount_Number = txtAgent_Account.Text
             Data_People(idxData_People).strPhone_Number = txtAgent_Phone.Text

@@ -7,7 +7,7 @@ Partial Public Class mcfiles
     ''' Deletes every selected pool file and clears its tag from all missions. The confirmation
     ''' defaults to No, so pressing Enter cancels.
     ''' </summary>
-    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         If MessageBox.Show("Removing Mission Critical Files may affect already defined Missions using these files.  Are you sure you want to remove these files?", "Remove Files?", MessageBoxButtons.YesNo, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Exit Sub
         Dim intcounter As Short
         Dim strTag As String
@@ -147,6 +147,8 @@ RemoveData:
                 .blnFile_System = False
             End With
         Next intcounter
+        ' The cleared mission tags are saved now; the MC-file table itself is written on close.
+        Write_DB.db_Data_Missions()
         ' Called once, after every selected item has been handled, because the loop reads
         ' lstPool_Files.SelectedItems on every pass.
         Download_File_Pool()
@@ -155,7 +157,7 @@ RemoveData:
     ''' <summary>
     ''' Loads up to eight selected files into the eight entry rows as new, unsaved entries.
     ''' </summary>
-    Private Sub btnImport_External_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnImport_External_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport_External.Click
         Dim intcounter As Short
         Dim Offset As Short
         ' Index 0 is unused. Slots 1 to 8 match rows 1 to 8.
@@ -247,7 +249,7 @@ RemoveData:
     ''' Toggles the four directory buttons together, using btnOS_Programs as the indicator of
     ''' whether they are showing.
     ''' </summary>
-    Private Sub lblDIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblDIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblDIR.Click
         If btnOS_Programs.Visible = True Then
             btnOS_Default.Visible = False
             btnOS_Programs.Visible = False
@@ -261,7 +263,7 @@ RemoveData:
         End If
     End Sub
 
-    Private Sub btnOS_Default_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOS_Default_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOS_Default.Click
         ' Passing a Text property ByRef makes Visual Basic copy the changed value back to the
         ' property after the call.
         DIR_Update(txtDIR1.Text, "c:")
@@ -278,7 +280,7 @@ RemoveData:
         btnOS_Documents.Visible = False
     End Sub
 
-    Private Sub btnOS_Programs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOS_Programs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOS_Programs.Click
         DIR_Update(txtDIR1.Text, "(programs)")
         DIR_Update(txtDIR2.Text, "(programs)")
         DIR_Update(txtDIR3.Text, "(programs)")
@@ -293,7 +295,7 @@ RemoveData:
         btnOS_Documents.Visible = False
     End Sub
 
-    Private Sub btnOS_Systems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOS_Systems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOS_Systems.Click
         DIR_Update(txtDIR1.Text, "(system)")
         DIR_Update(txtDIR2.Text, "(system)")
         DIR_Update(txtDIR3.Text, "(system)")
@@ -308,7 +310,7 @@ RemoveData:
         btnOS_Documents.Visible = False
     End Sub
 
-    Private Sub btnOS_Documents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOS_Documents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOS_Documents.Click
         DIR_Update(txtDIR1.Text, "(documents)")
         DIR_Update(txtDIR2.Text, "(documents)")
         DIR_Update(txtDIR3.Text, "(documents)")
@@ -332,8 +334,8 @@ RemoveData:
             Source = Source.Replace("c:", Replacer)
         ElseIf HAS_Embedded_Value.HAS_Embedded_Value(Source, "(programs)", False) Then
             Source = Source.Replace("(programs)", Replacer)
-        ElseIf HAS_Embedded_Value.HAS_Embedded_Value(Source, "(systems)", False) Then
-            Source = Source.Replace("(systems)", Replacer)
+        ElseIf HAS_Embedded_Value.HAS_Embedded_Value(Source, "(system)", False) Then
+            Source = Source.Replace("(system)", Replacer)
         ElseIf HAS_Embedded_Value.HAS_Embedded_Value(Source, "(documents)", False) Then
             Source = Source.Replace("(documents)", Replacer)
         End If

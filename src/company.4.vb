@@ -72,6 +72,8 @@ Partial Public Class company
 							End If
 						Loop While Nav.db_Data_MCFiles("next")
 					End If
+					Write_DB.db_Data_Missions()
+					Write_DB.db_Data_MCFiles()
 				End If
 				
 				' An edit writes name, sector, agents, assets and servers. Affinity values are not
@@ -108,13 +110,13 @@ Partial Public Class company
 			If txtCompanyName.Text = "" Then
 				Message_Prompt("Please Enter a Company Name", False, 1, False, True)
 				Exit Sub
-			ElseIf btnSelect_Agent1.Text = "" Then 
+			ElseIf btnSelect_Agent1.Text = "Select" Then 
 				Message_Prompt("Please Select this companies Representative Agents", False, 1, False, True)
 				Exit Sub
-			ElseIf btnSelect_Agent2.Text = "" Then 
+			ElseIf btnSelect_Agent2.Text = "Select" Then 
 				Message_Prompt("Please Select this companies Representative Agents", False, 1, False, True)
 				Exit Sub
-			ElseIf btnSelect_Agent3.Text = "" Then 
+			ElseIf btnSelect_Agent3.Text = "Select" Then 
 				Message_Prompt("Please Select this companies Representative Agents", False, 1, False, True)
 				Exit Sub
 			ElseIf lstSectors.Text = "" Then 

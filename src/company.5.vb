@@ -143,6 +143,7 @@ Partial Public Class company
                     If Index >= idx_bak + 1 Then
                         With Data_Companies(Index - 1)
                             .blnActive_Record = Data_Companies(Index).blnActive_Record
+                            .blnGame_Company = Data_Companies(Index).blnGame_Company
                             .strSector = Data_Companies(Index).strSector
                             .strName = Data_Companies(Index).strName
                             .strAgent1 = Data_Companies(Index).strAgent1
@@ -259,9 +260,10 @@ Partial Public Class company
     End Sub
     Private Sub btnStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStats.Click
         Dim frm_Page As New statistics
-
+        Dim idx_bak As Short = idxData_Companies
 
         frm_Page.ShowDialog()
+        idxData_Companies = idx_bak
     End Sub
     ''' <summary>
     ''' Adds a server in the lowest empty slot. Slots stay packed from 1 upward because the remove
@@ -276,7 +278,7 @@ Partial Public Class company
             Exit Sub
         End If
 
-        frm_Page.strOwned_by_Company = txtCompanyName.Text
+        frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server("")
         If frm_Page.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The record is written only when the search succeeds. A failed search leaves the
@@ -321,7 +323,7 @@ Partial Public Class company
         Dim frm_Page As New server
         Dim NewValue As String
 
-        frm_Page.strOwned_by_Company = txtCompanyName.Text
+        frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer1.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
@@ -338,7 +340,7 @@ Partial Public Class company
         Dim frm_Page As New server
         Dim NewValue As String
 
-        frm_Page.strOwned_by_Company = txtCompanyName.Text
+        frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer2.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -356,7 +358,7 @@ Partial Public Class company
         Dim frm_Page As New server
         Dim NewValue As String
 
-        frm_Page.strOwned_by_Company = txtCompanyName.Text
+        frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer3.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
@@ -373,7 +375,7 @@ Partial Public Class company
         Dim frm_Page As New server
         Dim NewValue As String
 
-        frm_Page.strOwned_by_Company = txtCompanyName.Text
+        frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer4.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
@@ -414,9 +416,10 @@ Partial Public Class company
                 Delete_Data_Servers(strServer1, .strServer1, True)
                 Server_Option_Buttons()
 
-                ' Only the server table is written here; the company's shifted server fields are
-                ' not saved by this handler.
+                ' The server and mission tables are written here; the company's shifted server
+                ' fields are saved when the editor closes.
                 Write_DB.db_Data_Servers()
+                Write_DB.db_Data_Missions()
             End With
         End If
     End Sub
@@ -444,6 +447,7 @@ Partial Public Class company
                 Delete_Data_Servers(strServer2, .strServer1, True)
                 Server_Option_Buttons()
                 Write_DB.db_Data_Servers()
+                Write_DB.db_Data_Missions()
             End With
         End If
     End Sub
@@ -467,6 +471,7 @@ Partial Public Class company
                 Delete_Data_Servers(strServer3, .strServer1, True)
                 Server_Option_Buttons()
                 Write_DB.db_Data_Servers()
+                Write_DB.db_Data_Missions()
             End With
         End If
     End Sub
@@ -487,6 +492,7 @@ Partial Public Class company
                 Delete_Data_Servers(strServer4, .strServer1, True)
                 Server_Option_Buttons()
                 Write_DB.db_Data_Servers()
+                Write_DB.db_Data_Missions()
             End With
         End If
     End Sub

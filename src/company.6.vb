@@ -333,9 +333,9 @@ Partial Public Class company
 
         End If
 
-        ' This runs whether or not the server was found. The button is enabled only when the
-        ' current company index is 4 or higher.
-        If 3 < idxData_Companies Then btnStats.Enabled = True Else btnStats.Enabled = False
+        ' This runs whether or not the server was found. The button is enabled only when there
+        ' are at least four companies.
+        If intData_Companies_Records >= 4 Then btnStats.Enabled = True Else btnStats.Enabled = False
 
     End Sub
 

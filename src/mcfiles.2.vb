@@ -150,7 +150,7 @@ Partial Public Class mcfiles
         End If
     End Function
 
-    Private Sub btnSave_File_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_File_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave_File_Data.Click
         strFile_Data(idxFile_Data) = txtFile_Data.Text
         File_Data_Panel.Visible = False
         txtFile_Data.Clear()
@@ -163,7 +163,7 @@ Partial Public Class mcfiles
         Me.MaximumSize = New System.Drawing.Size(800, 600)
     End Sub
 
-    Private Sub btnCancel_Add_File_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Add_File_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel_Add_File_Data.Click
         File_Data_Panel.Visible = False
         txtFile_Data.Clear()
         btnOptions.Visible = True
@@ -172,7 +172,7 @@ Partial Public Class mcfiles
         btnRemaining_Characters.Text = "Remaining Characters"
     End Sub
 
-    Private Sub btnSort_Filedata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSort_Filedata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort_Filedata.Click
         ' The array holds 10001 lines. If Parse_to_Array returns False, the error prompt is shown
         ' and the text is left unchanged.
         Dim strFileData_Array(10000) As String
@@ -198,7 +198,7 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnSort_and_Remove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSort_and_Remove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort_and_Remove.Click
         Dim strFileData_Array(10000) As String
         Dim strBuffer As String = GDM.Multiline_Converter.Converter(txtFile_Data.Text, True, False)
         Dim intCount As Integer
@@ -221,7 +221,7 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnFormat_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFormat_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormat_Data.Click
         Dim strBuffer As String = GDM.Multiline_Converter.Converter(txtFile_Data.Text, True, True)
         Dim strFileData_Array(10000) As String
         Dim intBounds(100) As Short
@@ -283,7 +283,7 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnWordwarp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnWordwarp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWordwarp.Click
         If txtFile_Data.WordWrap = True Then
             txtFile_Data.WordWrap = False
             btnWordwarp.Text = "Wordwrap Disabled"
@@ -298,7 +298,7 @@ Partial Public Class mcfiles
         btnRemaining_Characters.Text = "Remaining Characters: " & (25000 - Len(txtFile_Data.Text))
     End Sub
 
-    Private Sub btnFilter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFilter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.SelectedIndexChanged
         Download_File_Pool()
         ' The filter list hides itself once a choice has reloaded the pool. Clicking the pool
         ' label shows it again.
@@ -325,7 +325,7 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplace.Click
         ' An empty search text is skipped because String.Replace throws on an empty old value. An
         ' empty txtWith deletes every match.
         If Not txtFile_Data.Text = "" AndAlso Not txtReplace.Text = "" Then
@@ -339,7 +339,7 @@ Partial Public Class mcfiles
         txtFile_Data.Enabled = True
     End Sub
 
-    Private Sub btnNew_Entries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNew_Entries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew_Entries.Click
         ' Unlock_Controls is called for every index from 0 to 8.
         Unlock_Controls(0)
         Unlock_Controls(1)
@@ -355,7 +355,7 @@ Partial Public Class mcfiles
         btnCancel_Edit.Text = "Cancel New Files"
     End Sub
 
-    Private Sub btnSave_Entries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Entries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave_Entries.Click
         If Validation() Then
             ' Validation covers all rows before any is saved, so a bad row blocks the whole save.
             If Not txtFileName1.Text = "" Then Add_Preset_File(1)
@@ -375,11 +375,11 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnClear_Entries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClear_Entries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear_Entries.Click
         Clear_Controls()
     End Sub
 
-    Private Sub btnEdit_Files_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Files_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_File.Click
         ' The button caption doubles as the edit state ("Edit" means not editing), so changing the
         ' caption text breaks this check.
         If btnEdit_File.Text = "Edit" Then
@@ -407,7 +407,7 @@ Partial Public Class mcfiles
 
     End Sub
 
-    Private Sub btnEdit_Pool_File_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEdit_Pool_File_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Pool_File.Click
         ' This reads btnEdit_File's caption, not its own, so the menu item and the button share
         ' one edit state.
         If btnEdit_File.Text = "Edit" Then
@@ -434,13 +434,13 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnCancel_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel_Edit.Click
         Lock_Controls()
         Clear_Controls()
         blnEdit_Mode = False
     End Sub
 
-    Private Sub btnRefreshPool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefreshPool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshPool.Click, btnRefresh_Pool.Click
         Download_File_Pool()
         ' Clearing the selection raises SelectedIndexChanged, which disables Edit and Delete.
         lstPool_Files.SelectedIndex = -1

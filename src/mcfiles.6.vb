@@ -1,6 +1,32 @@
 Partial Public Class mcfiles
     Inherits System.Windows.Forms.Form
 
+    'Encrypt File
+    Private Sub btnEncrypted1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypted1.Click
+        btnEncrypted1.Text += 1
+        If btnEncrypted1.Text = 6 Then btnEncrypted1.Text = 0
+    End Sub
+
+    Private Sub btnEncrypted2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypted2.Click
+        btnEncrypted2.Text += 1
+        If btnEncrypted2.Text = 6 Then btnEncrypted2.Text = 0
+    End Sub
+
+    Private Sub btnEncrypted3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypted3.Click
+        btnEncrypted3.Text += 1
+        If btnEncrypted3.Text = 6 Then btnEncrypted3.Text = 0
+    End Sub
+
+    Private Sub btnEncrypted4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypted4.Click
+        btnEncrypted4.Text += 1
+        If btnEncrypted4.Text = 6 Then btnEncrypted4.Text = 0
+    End Sub
+
+    Private Sub btnEncrypted5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypted5.Click
+        btnEncrypted5.Text += 1
+        If btnEncrypted5.Text = 6 Then btnEncrypted5.Text = 0
+    End Sub
+
     Private Sub btnEncrypted6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypted6.Click
         ' The button caption holds the encryption level. With Option Strict Off, adding 1 to the
         ' caption string converts it to a number, so "5" becomes 6 and the caption shows "6". A
@@ -296,49 +322,49 @@ Partial Public Class mcfiles
     End Sub
 
     'Type
-    Private Sub txtType1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType1.TextChanged
         If Not txtType1.Text = Illegal_Text_Scanner(txtType1.Text, False, False, False) Then
             txtType1.Text = Illegal_Text_Scanner(txtType1.Text, False, False, False)
             txtType1.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType2.TextChanged
         If Not txtType2.Text = Illegal_Text_Scanner(txtType2.Text, False, False, False) Then
             txtType2.Text = Illegal_Text_Scanner(txtType2.Text, False, False, False)
             txtType2.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType3.TextChanged
         If Not txtType3.Text = Illegal_Text_Scanner(txtType3.Text, False, False, False) Then
             txtType3.Text = Illegal_Text_Scanner(txtType3.Text, False, False, False)
             txtType3.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType4.TextChanged
         If Not txtType4.Text = Illegal_Text_Scanner(txtType4.Text, False, False, False) Then
             txtType4.Text = Illegal_Text_Scanner(txtType4.Text, False, False, False)
             txtType4.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType5.TextChanged
         If Not txtType5.Text = Illegal_Text_Scanner(txtType5.Text, False, False, False) Then
             txtType5.Text = Illegal_Text_Scanner(txtType5.Text, False, False, False)
             txtType5.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType6.TextChanged
         If Not txtType6.Text = Illegal_Text_Scanner(txtType6.Text, False, False, False) Then
             txtType6.Text = Illegal_Text_Scanner(txtType6.Text, False, False, False)
             txtType6.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType7.TextChanged
         If Not txtType7.Text = Illegal_Text_Scanner(txtType7.Text, False, False, False) Then
             txtType7.Text = Illegal_Text_Scanner(txtType7.Text, False, False, False)
             txtType7.SelectionStart = 100
         End If
     End Sub
-    Private Sub txtType8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtType8.TextChanged
         If Not txtType8.Text = Illegal_Text_Scanner(txtType8.Text, False, False, False) Then
             txtType8.Text = Illegal_Text_Scanner(txtType8.Text, False, False, False)
             txtType8.SelectionStart = 100

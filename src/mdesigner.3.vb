@@ -108,16 +108,20 @@ Partial Public Class mdesigner
     End Sub
     Private Sub lstTarget_Company_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstTarget_Company.SelectedIndexChanged
 
-        If lstTarget_Company.SelectedIndex < 0 Then Exit Sub
+        If lstTarget_Company.SelectedIndex < 0 OrElse blnRestoring_Target_Company Then Exit Sub
         ' Switching target company discards the chosen files. On No, the previous selection is
-        ' restored. If restoring throws, the handler carries on and discards the files as if Yes
+        ' restored; blnRestoring_Target_Company keeps that restore from running this handler
+        ' again. If restoring throws, the handler carries on and discards the files as if Yes
         ' had been chosen.
         If Not blnLoading AndAlso lstMCFiles.Items.Count > 0 Then
             If MessageBox.Show("There are Mission Critical Files already prepared for this Mission.  Switching to another target company will discard these files.  Would you like to continue?", "Mission Critical Files Discard", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Try
+                    blnRestoring_Target_Company = True
                     lstTarget_Company.SelectedIndex = idxPrevious_Target_Company
                     Exit Sub
                 Catch
+                Finally
+                    blnRestoring_Target_Company = False
                 End Try
             End If
         End If
@@ -160,9 +164,12 @@ Partial Public Class mdesigner
             If MessageBox.Show("There are Mission Critical Files already prepared for this Mission.  Switching to another target company will discard these files.  Would you like to continue?", _
                                 "Mission Critical Files Discard", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Try
+                    blnRestoring_Target_Company = True
                     lstTarget_Company.SelectedIndex = idxPrevious_Target_Company
                     Exit Sub
                 Catch
+                Finally
+                    blnRestoring_Target_Company = False
                 End Try
             End If
         End If
@@ -227,6 +234,9 @@ Partial Public Class mdesigner
         ' Slots 1 to 4 count the file types s, d, m and r. Slot 0 is never used.
         Dim intMC_Files(4) As Int16
         Dim strInsertion_Key(20) As String
+
+        ' The keys on screen go into their slot before the briefing reads the key arrays.
+        Store_MCF_Keys()
 
         ' Search and Nav move these shared cursors. They are saved here and put back after the
         ' text is generated.
@@ -686,6 +696,11 @@ Partial Public Class mdesigner
     End Sub
 
     Private Sub lstPool_Files_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstPool_Files.SelectedIndexChanged
+
+        ' The keys on screen are stored for the listed file before they give way to the pool
+        ' file's; slot 0 then keeps a later store from writing pool keys into a listed file.
+        Store_MCF_Keys()
+        idxPrevious_MCF = 0
 
         ' Only Modify files show the insertion and removal key inputs.
         If HAS_Embedded_Value.HAS_Embedded_Value(lstPool_Files.Text, "Modify", False) Then

@@ -3,7 +3,11 @@ Option Explicit On
 Partial Public Class mdesigner
     Inherits System.Windows.Forms.Form
 
-    Private Sub lstMCFiles_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstMCFiles.SelectedIndexChanged
+    ''' <summary>
+    ''' Stores the keys on screen into the slot of the Modify file last selected in lstMCFiles.
+    ''' Save_Mission and the dialog generator call it too, so keys still on screen are kept.
+    ''' </summary>
+    Private Sub Store_MCF_Keys()
         Dim idxOld_MCF As Int16
 
         idxOld_MCF = idxPrevious_MCF - 1
@@ -13,8 +17,8 @@ Partial Public Class mdesigner
             ' idxOld_MCF is -1 on the first selection, so Items.Item throws and the empty Catch
             ' skips storing; nothing is saved for a slot that was never shown.
             If HAS_Embedded_Value.HAS_Embedded_Value(lstMCFiles.Items.Item(idxOld_MCF), "Modify", False) Then
-                ' The keys of the entry being left must be saved before idxPrevious_MCF moves on,
-                ' or they would land in the new entry's slot.
+                ' The keys of the entry being left must be saved before the selection handler
+                ' moves idxPrevious_MCF on, or they would land in the new entry's slot.
                 strRemoval_Keys(idxPrevious_MCF) = lstRemoval_Key.Text.Trim
                 ' An empty insertion key is stored as an empty string rather than left at its old
                 ' value.
@@ -26,6 +30,11 @@ Partial Public Class mdesigner
             End If
         Catch
         End Try
+
+    End Sub
+    Private Sub lstMCFiles_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstMCFiles.SelectedIndexChanged
+
+        Store_MCF_Keys()
 
         ' Key slots are numbered from 1 (SelectedIndex 0 gives slot 1), matching Tag1..Tag20 in
         ' Fill_Loaded_MCFiles; no selection gives slot 0.

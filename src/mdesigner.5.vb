@@ -1,11 +1,6 @@
 Partial Public Class mdesigner
     Inherits System.Windows.Forms.Form
 
-    Dim strBroadcast_Successfull As String
-    Dim strBroadcast_Failure As String
-    Dim strEMail_Successfull As String
-    Dim strEMail_Failure As String
-
     ''' <summary>
     ''' Adds one chosen file to lstMCFiles as a text row. Save_Mission parses these rows, so this
     ''' layout is part of the save.
@@ -104,6 +99,7 @@ Partial Public Class mdesigner
 
         Dim _Program_Sequence As Short
 
+        Store_MCF_Keys()
 
         If Validation() = True Then
 

@@ -144,6 +144,11 @@ Partial Public Class mdesigner
     '------------------------------------------------------------
     Dim idxPrevious_MCF As Short, idxPrevious_Target_Company As Short
 
+    'Set while a No puts the previous target company back, so
+    'that change does not run the target company handler again
+    '------------------------------------------------------------
+    Dim blnRestoring_Target_Company As Boolean
+
 
 
 

@@ -357,6 +357,7 @@ Public Class mdsplash
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         Dim frmmdesigner As New mdesigner
 
+        frmmdesigner.blnGame_Only_Override = blnGame_Only_Override
         ' An empty title opens the designer on a blank mission.
         frmmdesigner.Load_Mission("")
         frmmdesigner.ShowDialog()
@@ -477,6 +478,8 @@ Public Class mdsplash
     Private Sub Import_Mission_Data()
         Dim dbImports As New System.IO.StreamReader(OpenFile.FileName)
         Dim Streamline As String = dbImports.ReadLine()
+        ReDim Voided_Servers(160), Voided_Agents(130), Voided_MCFile_Tags(40), Voided_Missions(40), Voided_Companies(40)
+        idxVoided = 0 : idxVoided_Servers = 0
 
         ' The identifier line is written and read in plain text. Every later line goes through RFE
         ' with External_Data_Recurrions.
@@ -647,9 +650,9 @@ Public Class mdsplash
                             MessageBox.Show("Company " & Data_Companies(idxData_Companies).strName & " Already Exists")
 
                             Voided_Companies(idxVoided) = Data_Companies(idxData_Companies).strName
-                            Voided_Agents((idxVoided + 1) * 1) = Data_Companies(idxData_Companies).strAgent1
-                            Voided_Agents((idxVoided + 1) * 2) = Data_Companies(idxData_Companies).strAgent2
-                            Voided_Agents((idxVoided + 1) * 3) = Data_Companies(idxData_Companies).strAgent3
+                            Voided_Agents(idxVoided * 3) = Data_Companies(idxData_Companies).strAgent1
+                            Voided_Agents(idxVoided * 3 + 1) = Data_Companies(idxData_Companies).strAgent2
+                            Voided_Agents(idxVoided * 3 + 2) = Data_Companies(idxData_Companies).strAgent3
 
                             ' This is the same tag the export derives: the first 8 characters of
                             ' the name, trimmed. The export also lowercases it.
@@ -1052,20 +1055,20 @@ Public Class mdsplash
 
                                 ' The five message texts follow the fixed-width line, one per
                                 ' line, in this order. They are read without checking for "*" or
-                                ' section headers. Texts the export wrote as "[NULL]" are kept as
-                                ' that literal string.
+                                ' section headers. Texts the export wrote as "[NULL]" become "",
+                                ' as the database reader reads them.
                                 Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
-                                .strBriefing = Streamline
+                                .strBriefing = Replace(Streamline, "[NULL]", "")
                                 Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
-                                .strBroadcast_Successfull = Streamline
+                                .strBroadcast_Successfull = Replace(Streamline, "[NULL]", "")
                                 Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
-                                .strBroadcast_Failure = Streamline
+                                .strBroadcast_Failure = Replace(Streamline, "[NULL]", "")
                                 Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
-                                .strEMail_Successfull = Streamline
+                                .strEMail_Successfull = Replace(Streamline, "[NULL]", "")
                                 Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
                                 ' The loop test below sees this last text line. A failure e-mail
                                 ' text that begins with "//=" therefore ends the missions section.
-                                .strEMail_Failure = Streamline
+                                .strEMail_Failure = Replace(Streamline, "[NULL]", "")
 
                                 ' Missions funded by a company skipped as already existing are
                                 ' dropped, together with the MC file lines that follow them.

@@ -357,10 +357,10 @@ Public Class statistics
                             rect.Y = ((Row_Height + 1) * (c)) + Y_Start
                         ElseIf c < (idxData_Companies * 2) Then
                             rect.X = ((rect.Width + 1) * (x)) + X_Start + ((ParseList.GetLength(0) - 1) * rect.Width) + 10
-                            rect.Y = ((Row_Height + 1) * (c - (idxData_Companies * 2))) + Y_Start
+                            rect.Y = ((Row_Height + 1) * (c - idxData_Companies)) + Y_Start
                         ElseIf c < (idxData_Companies * 3) Then
                             rect.X = ((rect.Width + 1) * (x)) + X_Start + ((ParseList.GetLength(0) - 1) * rect.Width * 2) + 10
-                            rect.Y = ((Row_Height + 1) * (c - (idxData_Companies * 3))) + Y_Start
+                            rect.Y = ((Row_Height + 1) * (c - (idxData_Companies * 2))) + Y_Start
                         End If
                         If ParseList(x) <> "" Then
                             Dim Fill As SolidBrush

@@ -1,0 +1,357 @@
+Option Strict Off
+Option Explicit On
+Imports Microsoft.VisualBasic
+
+''' <summary>
+''' Record controls over the in-memory tables in GDM. Each table has its cursor idxData_X; these
+''' classes move it, search with it and fill slots. Only the counters that callers leave to them
+''' are touched here.
+''' </summary>
+Partial Public Module DBControls
+
+#Region "Class: Navigate"
+    Public Class Navigate
+
+        ' Every call below walks the whole array, up to its upper bound, in index order. The
+        ' counters are not used as a bound: deletes and imports leave inactive gaps with live
+        ' records above them.
+        '   "first" moves the cursor to the lowest active record.
+        '   "next"  moves it to the next active record after the cursor (a cursor of -1 starts at 0).
+        '   "null"  moves it to the lowest inactive slot and clears that slot. The slot is not
+        '           activated or counted; the caller does that, so a second "null" returns the
+        '           same slot.
+        ' When nothing qualifies the result is False and the cursor stays where it was.
+
+        Public Function db_Data_Companies(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_Companies, Data_Companies.GetUpperBound(0), Function(idx) Data_Companies(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_Companies = idxFound
+            If strMode.ToLower = "null" Then Data_Companies(idxFound) = New sctData_Companies
+            Return True
+        End Function
+
+        Public Function db_Data_Missions(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_Missions, Data_Missions.GetUpperBound(0), Function(idx) Data_Missions(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_Missions = idxFound
+            If strMode.ToLower = "null" Then Data_Missions(idxFound) = New sctData_Missions
+            Return True
+        End Function
+
+        Public Function db_Data_MCFiles(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_MCFiles, Data_MCFiles.GetUpperBound(0), Function(idx) Data_MCFiles(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_MCFiles = idxFound
+            If strMode.ToLower = "null" Then Data_MCFiles(idxFound) = New sctData_MCFiles
+            Return True
+        End Function
+
+        Public Function db_Data_Servers(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_Servers, Data_Servers.GetUpperBound(0), Function(idx) Data_Servers(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_Servers = idxFound
+            If strMode.ToLower = "null" Then Data_Servers(idxFound) = New sctData_Servers
+            Return True
+        End Function
+
+        Public Function db_Data_People(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_People, Data_People.GetUpperBound(0), Function(idx) Data_People(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_People = idxFound
+            If strMode.ToLower = "null" Then Data_People(idxFound) = New sctData_People
+            Return True
+        End Function
+
+        Public Function db_Data_Ports(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_Ports, Data_Ports.GetUpperBound(0), Function(idx) Data_Ports(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_Ports = idxFound
+            If strMode.ToLower = "null" Then Data_Ports(idxFound) = New sctData_Ports
+            Return True
+        End Function
+
+        Public Function db_Data_File_Presets(ByVal strMode As String) As Boolean
+            Dim idxFound As Integer = Find_Slot(strMode, idxData_File_Presets, Data_File_Presets.GetUpperBound(0), Function(idx) Data_File_Presets(idx).blnActive_Record)
+            If idxFound = -1 Then Return False
+            idxData_File_Presets = idxFound
+            If strMode.ToLower = "null" Then Data_File_Presets(idxFound) = New sctData_File_Presets
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Returns the slot the mode asks for, or -1 when there is none or the mode is unknown.
+        ''' </summary>
+        Private Function Find_Slot(ByVal strMode As String, ByVal idxCursor As Integer, ByVal intUpper_Bound As Integer, ByVal IS_Active As Func(Of Integer, Boolean)) As Integer
+            Dim idx As Integer
+            Select Case strMode.ToLower
+                Case "first"
+                    For idx = 0 To intUpper_Bound
+                        If IS_Active(idx) Then Return idx
+                    Next
+                Case "next"
+                    For idx = idxCursor + 1 To intUpper_Bound
+                        If IS_Active(idx) Then Return idx
+                    Next
+                Case "null"
+                    For idx = 0 To intUpper_Bound
+                        If Not IS_Active(idx) Then Return idx
+                    Next
+            End Select
+            Return -1
+        End Function
+
+    End Class
+#End Region
+
+#Region "Class: Find_Record"
+    Public Class Find_Record
+
+        ' Each search is an exact match, ignoring case, over active records only. On a match the
+        ' cursor stays on it unless blnBackup_Index is set; with blnBackup_Index the cursor is put
+        ' back where it was, match or not (the imports test a filled but inactive slot and keep
+        ' working on it). blnReset_Index starts the scan at the first record; without it the scan
+        ' goes on from the cursor. An empty or Nothing key finds nothing.
+
+        Public Function db_Data_Companies(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
+            Dim Backup_Index As Short = idxData_Companies
+            If blnReset_Index Then
+                If Not Nav.db_Data_Companies("first") Then
+                    Exit Function
+                End If
+            End If
+            If strSearch_Key <> "" Then
+                strSearch_Key = strSearch_Key.ToLower
+                Do
+                    If Data_Companies(idxData_Companies).blnActive_Record AndAlso LCase(Data_Companies(idxData_Companies).strName) = strSearch_Key Then
+                        db_Data_Companies = True
+                    End If
+                Loop While Not db_Data_Companies AndAlso Nav.db_Data_Companies("next")
+            End If
+            If blnBackup_Index Then
+                idxData_Companies = Backup_Index
+            End If
+        End Function
+
+        Public Function db_Data_People(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
+            Dim Backup_Index As Short = idxData_People
+            If blnReset_Index Then
+                If Not Nav.db_Data_People("first") Then
+                    Exit Function
+                End If
+            End If
+            If strSearch_Key <> "" Then
+                strSearch_Key = strSearch_Key.ToLower
+                Do
+                    If Data_People(idxData_People).blnActive_Record AndAlso LCase(Data_People(idxData_People).strName) = strSearch_Key Then
+                        db_Data_People = True
+                    End If
+                Loop While Not db_Data_People AndAlso Nav.db_Data_People("next")
+            End If
+            If blnBackup_Index Then
+                idxData_People = Backup_Index
+            End If
+        End Function
+
+        Public Function db_Data_Missions(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
+            Dim Backup_Index As Short = idxData_Missions
+            If blnReset_Index Then
+                If Not Nav.db_Data_Missions("first") Then
+                    Exit Function
+                End If
+            End If
+            If strSearch_Key <> "" Then
+                strSearch_Key = strSearch_Key.ToLower
+                Do
+                    If Data_Missions(idxData_Missions).blnActive_Record AndAlso LCase(Data_Missions(idxData_Missions).strMission_Title) = strSearch_Key Then
+                        db_Data_Missions = True
+                    End If
+                Loop While Not db_Data_Missions AndAlso Nav.db_Data_Missions("next")
+            End If
+            If blnBackup_Index Then
+                idxData_Missions = Backup_Index
+            End If
+        End Function
+
+        ''' <summary>
+        ''' Servers are keyed by WAN IP address.
+        ''' </summary>
+        Public Function db_Data_Servers(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
+            Dim Backup_Index As Short = idxData_Servers
+            If blnReset_Index Then
+                If Not Nav.db_Data_Servers("first") Then
+                    Exit Function
+                End If
+            End If
+            If strSearch_Key <> "" Then
+                strSearch_Key = strSearch_Key.ToLower
+                Do
+                    If Data_Servers(idxData_Servers).blnActive_Record AndAlso LCase(Data_Servers(idxData_Servers).strWANIP_Address) = strSearch_Key Then
+                        db_Data_Servers = True
+                    End If
+                Loop While Not db_Data_Servers AndAlso Nav.db_Data_Servers("next")
+            End If
+            If blnBackup_Index Then
+                idxData_Servers = Backup_Index
+            End If
+        End Function
+
+        ''' <summary>
+        ''' An MC file matches when its folder and name together equal strSearch_Key and its program
+        ''' relation equals strProgram_Relations, both compared trimmed.
+        ''' </summary>
+        Public Function db_Data_MCFiles(ByVal strSearch_Key As String, ByVal strProgram_Relations As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
+            Dim Backup_Index As Short = idxData_MCFiles
+            If blnReset_Index Then
+                If Not Nav.db_Data_MCFiles("first") Then
+                    Exit Function
+                End If
+            End If
+            If strSearch_Key <> "" Then
+                strSearch_Key = strSearch_Key.Trim.ToLower
+                strProgram_Relations = LCase(Trim(strProgram_Relations))
+                Do
+                    With Data_MCFiles(idxData_MCFiles)
+                        If .blnActive_Record AndAlso LCase(Trim(.strFile_Directory & .strFile_Name)) = strSearch_Key AndAlso LCase(Trim(.strProgram_Relations)) = strProgram_Relations Then
+                            db_Data_MCFiles = True
+                        End If
+                    End With
+                Loop While Not db_Data_MCFiles AndAlso Nav.db_Data_MCFiles("next")
+            End If
+            If blnBackup_Index Then
+                idxData_MCFiles = Backup_Index
+            End If
+        End Function
+
+        ''' <summary>
+        ''' strSearch_Key is the five digits of a tag, without the "[TAG]" header.
+        ''' </summary>
+        Public Function db_Data_MCFiles_Tags(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
+            Dim Backup_Index As Short = idxData_MCFiles
+            If blnReset_Index Then
+                If Not Nav.db_Data_MCFiles("first") Then
+                    Exit Function
+                End If
+            End If
+            If strSearch_Key <> "" Then
+                Do
+                    If Data_MCFiles(idxData_MCFiles).blnActive_Record AndAlso Retrieve_MCFTag(idxData_MCFiles, True) = strSearch_Key Then
+                        db_Data_MCFiles_Tags = True
+                    End If
+                Loop While Not db_Data_MCFiles_Tags AndAlso Nav.db_Data_MCFiles("next")
+            End If
+            If blnBackup_Index Then
+                idxData_MCFiles = Backup_Index
+            End If
+        End Function
+
+    End Class
+#End Region
+
+#Region "Class: Add_Record"
+    Public Class Add_Record
+
+        ''' <summary>
+        ''' Fills the first inactive archive slot with the given fields, activates it and counts it
+        ''' on both counters. Returns False when every slot is in use. The archive cursor is not
+        ''' moved. Both callers pass True, False, False for the three trailing flags; nothing in the
+        ''' program says what they select, and they do not change how the record is filled.
+        ''' </summary>
+        Public Function db_User_File_Archive(ByVal strIP_Address As String, ByVal strFile_Name As String, ByVal strFile_Directory As String, _
+                                             ByVal strFile_Type As String, ByVal intFile_Size As Integer, ByVal intEncrypted As Short, ByVal intCompressed As Short, _
+                                             ByVal strFile_Date As String, ByVal blnFile_System As Boolean, ByVal strFile_Data As String, _
+                                             ByVal blnFlag1 As Boolean, ByVal blnFlag2 As Boolean, ByVal blnFlag3 As Boolean) As Boolean
+            For idxSlot As Short = 0 To User_File_Archive.GetUpperBound(0)
+                If Not User_File_Archive(idxSlot).blnActive_Record Then
+                    User_File_Archive(idxSlot) = New sctUser_File_Archive
+                    With User_File_Archive(idxSlot)
+                        .strIP_Address = strIP_Address
+                        .strFile_Name = strFile_Name
+                        .strFile_Directory = strFile_Directory
+                        .strFile_Type = strFile_Type
+                        .intFile_Size = intFile_Size
+                        .intEncrypted = intEncrypted
+                        .intCompressed = intCompressed
+                        .strFile_Date = strFile_Date
+                        .blnFile_System = blnFile_System
+                        .strFile_Data = strFile_Data
+                        .blnActive_Record = True
+                    End With
+                    intUser_File_Archive_Records += 1
+                    intUser_File_Archive_Actual_Records += 1
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
+
+    End Class
+#End Region
+
+#Region "Class: Sort_Records"
+    Public Class Sort_Records
+
+        ' Both sorts pack the active records into slots 0 to N-1 in key order (ignoring case;
+        ' equal keys keep their slot order), with the inactive slots after them in their old
+        ' order. Whole records move, and the cursor follows the record it was on.
+
+        ''' <summary>
+        ''' People are ordered by name. The agent dialog maps list rows straight to array slots, so
+        ''' it relies on this packing.
+        ''' </summary>
+        Public Sub db_Data_People()
+            Dim Order() As Integer = Packed_Order(Data_People.GetUpperBound(0), Function(idx) Data_People(idx).blnActive_Record, Function(idx) Data_People(idx).strName)
+            Dim Sorted(Data_People.GetUpperBound(0)) As sctData_People
+            Dim idxNew_Cursor As Short = idxData_People
+            For idx As Integer = 0 To Order.GetUpperBound(0)
+                Sorted(idx) = Data_People(Order(idx))
+                If Order(idx) = idxData_People Then idxNew_Cursor = idx
+            Next
+            Array.Copy(Sorted, Data_People, Sorted.Length)
+            idxData_People = idxNew_Cursor
+        End Sub
+
+        ''' <summary>
+        ''' MC files are ordered by folder and name together.
+        ''' </summary>
+        Public Sub db_Data_MCFiles()
+            Dim Order() As Integer = Packed_Order(Data_MCFiles.GetUpperBound(0), Function(idx) Data_MCFiles(idx).blnActive_Record, Function(idx) Data_MCFiles(idx).strFile_Directory & Data_MCFiles(idx).strFile_Name)
+            Dim Sorted(Data_MCFiles.GetUpperBound(0)) As sctData_MCFiles
+            Dim idxNew_Cursor As Short = idxData_MCFiles
+            For idx As Integer = 0 To Order.GetUpperBound(0)
+                Sorted(idx) = Data_MCFiles(Order(idx))
+                If Order(idx) = idxData_MCFiles Then idxNew_Cursor = idx
+            Next
+            Array.Copy(Sorted, Data_MCFiles, Sorted.Length)
+            idxData_MCFiles = idxNew_Cursor
+        End Sub
+
+        ''' <summary>
+        ''' Returns the old slot of the record that goes into each new slot.
+        ''' </summary>
+        Private Function Packed_Order(ByVal intUpper_Bound As Integer, ByVal IS_Active As Func(Of Integer, Boolean), ByVal Sort_Key As Func(Of Integer, String)) As Integer()
+            Dim Active As New List(Of Integer), Inactive As New List(Of Integer)
+            For idx As Integer = 0 To intUpper_Bound
+                If IS_Active(idx) Then Active.Add(idx) Else Inactive.Add(idx)
+            Next
+            ' List.Sort is not stable, so equal keys fall back to slot order.
+            Active.Sort(Function(a, b)
+                            Dim intResult As Integer = StrComp(Sort_Key(a), Sort_Key(b), CompareMethod.Text)
+                            If intResult = 0 Then intResult = a.CompareTo(b)
+                            Return intResult
+                        End Function)
+            Active.AddRange(Inactive)
+            Return Active.ToArray
+        End Function
+
+    End Class
+#End Region
+
+#Region "Class: Delete_Record"
+    ''' <summary>
+    ''' GDM creates it, but no member of it is called: deletes are done by the forms themselves.
+    ''' </summary>
+    Public Class Delete_Record
+    End Class
+#End Region
+
+End Module
