@@ -1375,7 +1375,7 @@ Partial Class mcfiles
         Me.ClientSize = New System.Drawing.Size(792, 573)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnOS_Default, Me.btnOS_Documents, Me.btnOS_Systems, Me.btnOS_Programs, Me.File_Data_Panel, Me.btnEdit_File, Me.btnRefresh_Pool, Me.lblPool_Label, Me.btnFilter, Me.lstPool_Files, Me.txtDIR8, Me.txtDIR7, Me.txtDIR6, Me.txtDIR5, Me.txtDIR4, Me.txtDIR3, Me.txtDIR2, Me.txtDIR1, Me.lstPool8, Me.lstPool7, Me.lstPool6, Me.lstPool5, Me.lstPool4, Me.lstPool3, Me.lstPool2, Me.Label1, Me.lstPool1, Me.txtType8, Me.txtType7, Me.txtType6, Me.txtType5, Me.txtType4, Me.txtType3, Me.txtType2, Me.txtType1, Me.lblDIR, Me.Label24, Me.btnAddinfo8, Me.btnCompressed8, Me.btnEncrypted8, Me.txtSize8, Me.txtFileName8, Me.btnAddinfo7, Me.btnCompressed7, Me.btnEncrypted7, Me.txtSize7, Me.txtFileName7, Me.btnAddinfo6, Me.btnCompressed6, Me.btnEncrypted6, Me.txtSize6, Me.txtFileName6, Me.btnEncrypted5, Me.btnAddinfo5, Me.txtSize5, Me.btnEncrypted4, Me.txtSize4, Me.btnEncrypted3, Me.btnCompressed5, Me.btnCompressed4, Me.txtSize3, Me.btnAddinfo4, Me.txtFileName5, Me.txtFileName4, Me.btnCompressed3, Me.btnAddinfo3, Me.txtFileName3, Me.btnAddinfo2, Me.btnCompressed2, Me.btnEncrypted2, Me.txtSize2, Me.txtFileName2, Me.Label25, Me.btnAddinfo1, Me.btnCompressed1, Me.btnEncrypted1, Me.Label20, Me.txtFileName1, Me.txtSize1, Me.Label22, Me.Label23, Me.pnlReplace})
         Me.ForeColor = System.Drawing.Color.Black
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
         Me.MaximumSize = New System.Drawing.Size(800, 600)
         Me.Menu = Me.MainMenu
         Me.MinimumSize = New System.Drawing.Size(800, 600)

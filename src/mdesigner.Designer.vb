@@ -779,7 +779,7 @@ Partial Public Class mdesigner
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(794, 575)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.pnlMCFiles, Me.Dialog_Box, Me.GroupBox3, Me.Details_Box})
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximumSize = New System.Drawing.Size(800, 600)
         Me.Menu = Me.MainMenu
         Me.MinimumSize = New System.Drawing.Size(800, 600)

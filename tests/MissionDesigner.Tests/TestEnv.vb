@@ -59,6 +59,11 @@ Public Class Answers
         Actions(GetType(T)) = Sub(f) act(DirectCast(f, T))
     End Sub
 
+    ''' <summary>As [On](Of T), for a form type a test can't name, such as Mono's file dialog form.</summary>
+    Public Sub [On](ByVal formType As Type, ByVal act As Action(Of Form))
+        Actions(formType) = act
+    End Sub
+
     Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAnswer.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not frm.Visible OrElse Seen.Contains(frm) Then Continue For
