@@ -98,30 +98,22 @@ Public Class agent
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
 
         idxPerson_Image = idxPerson_Image + 1
-        If idxPerson_Image = 24 Then
-            picCharacter1.Image = Photo_People(idxPerson_Image - 1)
-        ElseIf idxPerson_Image = 25 Then
+        If idxPerson_Image = 25 Then
             ' The index runs from 1 to 24, and stepping past 24 wraps back to 1.
             idxPerson_Image = 1
-            picCharacter1.Image = Photo_People(24)
-        Else
-            picCharacter1.Image = Photo_People(idxPerson_Image - 1)
         End If
+        picCharacter1.Image = Photo_People(idxPerson_Image)
 
     End Sub
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
 
         idxPerson_Image = idxPerson_Image - 1
-        If idxPerson_Image = 1 Then
-            picCharacter1.Image = Photo_People(24)
-        ElseIf idxPerson_Image = 0 Then
+        If idxPerson_Image = 0 Then
             ' Stepping below 1 wraps to 24.
             idxPerson_Image = 24
-            picCharacter1.Image = Photo_People(idxPerson_Image - 1)
-        Else
-            picCharacter1.Image = Photo_People(idxPerson_Image - 1)
         End If
+        picCharacter1.Image = Photo_People(idxPerson_Image)
 
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class company
 	
 	Private Sub company_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Prepare_Company_Creation()
-		Fill_Sectors("")
+		Fill_Sectors(lstSectors.Text)
 	End Sub
 	
 	Private Sub company_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
@@ -41,6 +41,7 @@ Partial Public Class company
 				
 			End If
 		End If
+		Assigning_Agent.Dispose()
 	End Sub
 	
 	Private Sub btnSelect_Agent2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect_Agent2.Click
@@ -79,6 +80,7 @@ Partial Public Class company
 				
 			End If
 		End If
+		Assigning_Agent.Dispose()
 	End Sub
 	
 	Private Sub btnSelect_Agent3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect_Agent3.Click
@@ -129,6 +131,7 @@ Partial Public Class company
 				
 			End If
 		End If
+		Assigning_Agent.Dispose()
 	End Sub
 	
 	Private Sub btnSelect_Agent1_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect_Agent1.MouseEnter
@@ -247,7 +250,7 @@ Partial Public Class company
 			lstSectors.DropDownStyle = ComboBoxStyle.Simple
 			lstSectors.Enabled = False
 			
-			Fill_Sectors("")
+			Fill_Sectors(lstSectors.Text)
 			
 		End If
 	End Sub

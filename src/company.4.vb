@@ -477,6 +477,7 @@ Partial Public Class company
 			
 			' This reset mirrors the one at the end of the edit path. Keep the two in step so the
 			' form returns to the same browse state after either kind of save.
+			btnNew.Text = "New"
 			txtCompanyName.Clear
 			lstCompanies.Visible = True
 			lstCompanies.Enabled = True

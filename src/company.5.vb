@@ -245,7 +245,7 @@ Partial Public Class company
             Reset_Form_Data()
             Reset_Company_Sliders()
             Prepare_Company_Creation()
-            Fill_Sectors("")
+            Fill_Sectors(lstSectors.Text)
         End With
 
     End Sub
@@ -257,6 +257,7 @@ Partial Public Class company
         frm_Page.strCompany_Preset_Tag = Mid(lstCompanies.Text, 1, 8).ToLower.Trim
         frm_Page.Download_File_Pool()
         frm_Page.ShowDialog()
+        frm_Page.Dispose()
     End Sub
     Private Sub btnStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStats.Click
         Dim frm_Page As New statistics
@@ -264,6 +265,7 @@ Partial Public Class company
 
         frm_Page.ShowDialog()
         idxData_Companies = idx_bak
+        frm_Page.Dispose()
     End Sub
     ''' <summary>
     ''' Adds a server in the lowest empty slot. Slots stay packed from 1 upward because the remove
@@ -314,6 +316,7 @@ Partial Public Class company
             End If
             Server_Option_Buttons()
         End If
+        frm_Page.Dispose()
     End Sub
     ''' <summary>
     ''' Edits server slot 1 in place. The company field again receives the IP, and nothing is
@@ -335,6 +338,7 @@ Partial Public Class company
                 Server_Option_Buttons()
             End If
         End If
+        frm_Page.Dispose()
     End Sub
     Private Sub btnEdit_Server2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server2.Click
         Dim frm_Page As New server
@@ -353,6 +357,7 @@ Partial Public Class company
                 Server_Option_Buttons()
             End If
         End If
+        frm_Page.Dispose()
     End Sub
     Private Sub btnEdit_Server3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server3.Click
         Dim frm_Page As New server
@@ -370,6 +375,7 @@ Partial Public Class company
                 Server_Option_Buttons()
             End If
         End If
+        frm_Page.Dispose()
     End Sub
     Private Sub btnEdit_Server4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server4.Click
         Dim frm_Page As New server
@@ -387,6 +393,7 @@ Partial Public Class company
                 Server_Option_Buttons()
             End If
         End If
+        frm_Page.Dispose()
     End Sub
     ''' <summary>
     ''' Removes server 1 and shifts servers 2 to 4 down one slot, keeping the slots packed for

@@ -775,8 +775,8 @@ Public Class statistics
                     End If
                 Loop While Nav_Companies("next")
             End If
-            ' With fewer than two companies at 10 assets or more, no mission runs and the count
-            ' does not advance.
+            ' With fewer than two companies at 10 assets or more, no mission runs. Bankrupt
+            ' companies never recover, so the batch ends here.
             If cnt_Active_Companies >= 2 Then
                 ' An empty name never matches, so the default call draws the funder at random.
                 If Search_Companies(strFunding_Company, False, True) Then
@@ -1069,6 +1069,8 @@ Public Class statistics
                         picAffiliations.Refresh()
                     End If
                 End If
+            Else
+                generate_missions = CInt(cmbMissions.Text)
             End If
         End If
     End Function

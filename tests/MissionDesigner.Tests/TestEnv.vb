@@ -64,6 +64,28 @@ Public Class Answers
         Actions(formType) = act
     End Sub
 
+    ''' <summary>
+    ''' Answers the next file dialogs as a user would: types strPath as the file name and clicks
+    ''' Open or Save. Mono shows a file dialog as a form of its own, CommonDialog's DialogForm.
+    ''' </summary>
+    Public Sub OnFile(ByVal strPath As String)
+        Actions(GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)) =
+            Sub(f)
+                Dim dlg As Object = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                DirectCast(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), ComboBox).Text = strPath
+                DirectCast(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), Button).PerformClick()
+                ' The dialog shows the same form again next time: answer that showing too.
+                AddHandler f.VisibleChanged, AddressOf Forget_When_Hidden
+            End Sub
+    End Sub
+
+    Private Sub Forget_When_Hidden(ByVal sender As Object, ByVal e As EventArgs)
+        Dim frm As Form = DirectCast(sender, Form)
+        If frm.Visible Then Return
+        Seen.Remove(frm)
+        RemoveHandler frm.VisibleChanged, AddressOf Forget_When_Hidden
+    End Sub
+
     Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAnswer.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not frm.Visible OrElse Seen.Contains(frm) Then Continue For
