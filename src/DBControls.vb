@@ -23,81 +23,54 @@ Partial Public Module DBControls
         ' When nothing qualifies the result is False and the cursor stays where it was.
 
         Public Function db_Data_Companies(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_Companies, Data_Companies.GetUpperBound(0), Function(idx) Data_Companies(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_Companies = idxFound
-            If strMode.ToLower = "null" Then Data_Companies(idxFound) = New sctData_Companies
-            Return True
+            Return Move_Cursor(strMode, idxData_Companies, Data_Companies, Function(r) r.blnActive_Record)
         End Function
 
         Public Function db_Data_Missions(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_Missions, Data_Missions.GetUpperBound(0), Function(idx) Data_Missions(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_Missions = idxFound
-            If strMode.ToLower = "null" Then Data_Missions(idxFound) = New sctData_Missions
-            Return True
+            Return Move_Cursor(strMode, idxData_Missions, Data_Missions, Function(r) r.blnActive_Record)
         End Function
 
         Public Function db_Data_MCFiles(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_MCFiles, Data_MCFiles.GetUpperBound(0), Function(idx) Data_MCFiles(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_MCFiles = idxFound
-            If strMode.ToLower = "null" Then Data_MCFiles(idxFound) = New sctData_MCFiles
-            Return True
+            Return Move_Cursor(strMode, idxData_MCFiles, Data_MCFiles, Function(r) r.blnActive_Record)
         End Function
 
         Public Function db_Data_Servers(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_Servers, Data_Servers.GetUpperBound(0), Function(idx) Data_Servers(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_Servers = idxFound
-            If strMode.ToLower = "null" Then Data_Servers(idxFound) = New sctData_Servers
-            Return True
+            Return Move_Cursor(strMode, idxData_Servers, Data_Servers, Function(r) r.blnActive_Record)
         End Function
 
         Public Function db_Data_People(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_People, Data_People.GetUpperBound(0), Function(idx) Data_People(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_People = idxFound
-            If strMode.ToLower = "null" Then Data_People(idxFound) = New sctData_People
-            Return True
+            Return Move_Cursor(strMode, idxData_People, Data_People, Function(r) r.blnActive_Record)
         End Function
 
         Public Function db_Data_Ports(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_Ports, Data_Ports.GetUpperBound(0), Function(idx) Data_Ports(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_Ports = idxFound
-            If strMode.ToLower = "null" Then Data_Ports(idxFound) = New sctData_Ports
-            Return True
+            Return Move_Cursor(strMode, idxData_Ports, Data_Ports, Function(r) r.blnActive_Record)
         End Function
 
         Public Function db_Data_File_Presets(ByVal strMode As String) As Boolean
-            Dim idxFound As Integer = Find_Slot(strMode, idxData_File_Presets, Data_File_Presets.GetUpperBound(0), Function(idx) Data_File_Presets(idx).blnActive_Record)
-            If idxFound = -1 Then Return False
-            idxData_File_Presets = idxFound
-            If strMode.ToLower = "null" Then Data_File_Presets(idxFound) = New sctData_File_Presets
-            Return True
+            Return Move_Cursor(strMode, idxData_File_Presets, Data_File_Presets, Function(r) r.blnActive_Record)
         End Function
 
         ''' <summary>
-        ''' Returns the slot the mode asks for, or -1 when there is none or the mode is unknown.
+        ''' Moves idxCursor to the slot the mode asks for, clearing it for "null". Returns False, with
+        ''' the cursor left alone, when there is none or the mode is unknown.
         ''' </summary>
-        Private Function Find_Slot(ByVal strMode As String, ByVal idxCursor As Integer, ByVal intUpper_Bound As Integer, ByVal IS_Active As Func(Of Integer, Boolean)) As Integer
-            Dim idx As Integer
+        Private Function Move_Cursor(Of T As New)(ByVal strMode As String, ByRef idxCursor As Short, ByVal Table() As T, ByVal IS_Active As Func(Of T, Boolean)) As Boolean
+            Dim idx, idxFrom As Integer
+            Dim blnWant_Active As Boolean = True
             Select Case strMode.ToLower
                 Case "first"
-                    For idx = 0 To intUpper_Bound
-                        If IS_Active(idx) Then Return idx
-                    Next
-                Case "next"
-                    For idx = idxCursor + 1 To intUpper_Bound
-                        If IS_Active(idx) Then Return idx
-                    Next
-                Case "null"
-                    For idx = 0 To intUpper_Bound
-                        If Not IS_Active(idx) Then Return idx
-                    Next
+                Case "next" : idxFrom = idxCursor + 1
+                Case "null" : blnWant_Active = False
+                Case Else : Return False
             End Select
-            Return -1
+            For idx = idxFrom To Table.GetUpperBound(0)
+                If IS_Active(Table(idx)) = blnWant_Active Then
+                    idxCursor = idx
+                    If Not blnWant_Active Then Table(idx) = New T
+                    Return True
+                End If
+            Next
+            Return False
         End Function
 
     End Class
@@ -299,49 +272,39 @@ Partial Public Module DBControls
         ''' it relies on this packing.
         ''' </summary>
         Public Sub db_Data_People()
-            Dim Order() As Integer = Packed_Order(Data_People.GetUpperBound(0), Function(idx) Data_People(idx).blnActive_Record, Function(idx) Data_People(idx).strName)
-            Dim Sorted(Data_People.GetUpperBound(0)) As sctData_People
-            Dim idxNew_Cursor As Short = idxData_People
-            For idx As Integer = 0 To Order.GetUpperBound(0)
-                Sorted(idx) = Data_People(Order(idx))
-                If Order(idx) = idxData_People Then idxNew_Cursor = idx
-            Next
-            Array.Copy(Sorted, Data_People, Sorted.Length)
-            idxData_People = idxNew_Cursor
+            Pack(Data_People, idxData_People, Function(r) r.blnActive_Record, Function(r) r.strName)
         End Sub
 
         ''' <summary>
         ''' MC files are ordered by folder and name together.
         ''' </summary>
         Public Sub db_Data_MCFiles()
-            Dim Order() As Integer = Packed_Order(Data_MCFiles.GetUpperBound(0), Function(idx) Data_MCFiles(idx).blnActive_Record, Function(idx) Data_MCFiles(idx).strFile_Directory & Data_MCFiles(idx).strFile_Name)
-            Dim Sorted(Data_MCFiles.GetUpperBound(0)) As sctData_MCFiles
-            Dim idxNew_Cursor As Short = idxData_MCFiles
-            For idx As Integer = 0 To Order.GetUpperBound(0)
-                Sorted(idx) = Data_MCFiles(Order(idx))
-                If Order(idx) = idxData_MCFiles Then idxNew_Cursor = idx
-            Next
-            Array.Copy(Sorted, Data_MCFiles, Sorted.Length)
-            idxData_MCFiles = idxNew_Cursor
+            Pack(Data_MCFiles, idxData_MCFiles, Function(r) r.blnActive_Record, Function(r) r.strFile_Directory & r.strFile_Name)
         End Sub
 
-        ''' <summary>
-        ''' Returns the old slot of the record that goes into each new slot.
-        ''' </summary>
-        Private Function Packed_Order(ByVal intUpper_Bound As Integer, ByVal IS_Active As Func(Of Integer, Boolean), ByVal Sort_Key As Func(Of Integer, String)) As Integer()
+        Private Sub Pack(Of T)(ByVal Table() As T, ByRef idxCursor As Short, ByVal IS_Active As Func(Of T, Boolean), ByVal Sort_Key As Func(Of T, String))
             Dim Active As New List(Of Integer), Inactive As New List(Of Integer)
-            For idx As Integer = 0 To intUpper_Bound
-                If IS_Active(idx) Then Active.Add(idx) Else Inactive.Add(idx)
+            For idx As Integer = 0 To Table.GetUpperBound(0)
+                If IS_Active(Table(idx)) Then Active.Add(idx) Else Inactive.Add(idx)
             Next
             ' List.Sort is not stable, so equal keys fall back to slot order.
             Active.Sort(Function(a, b)
-                            Dim intResult As Integer = StrComp(Sort_Key(a), Sort_Key(b), CompareMethod.Text)
+                            Dim intResult As Integer = StrComp(Sort_Key(Table(a)), Sort_Key(Table(b)), CompareMethod.Text)
                             If intResult = 0 Then intResult = a.CompareTo(b)
                             Return intResult
                         End Function)
             Active.AddRange(Inactive)
-            Return Active.ToArray
-        End Function
+
+            ' Each new slot takes the record of the old slot listed for it.
+            Dim Sorted(Table.GetUpperBound(0)) As T
+            Dim idxNew_Cursor As Short = idxCursor
+            For idx As Integer = 0 To Active.Count - 1
+                Sorted(idx) = Table(Active(idx))
+                If Active(idx) = idxCursor Then idxNew_Cursor = idx
+            Next
+            Array.Copy(Sorted, Table, Sorted.Length)
+            idxCursor = idxNew_Cursor
+        End Sub
 
     End Class
 #End Region
