@@ -92,6 +92,7 @@ Partial Public Class mcfiles
                 btnFile_Data_Options.Enabled = False
                 txtFile_Data.Enabled = False
             End If
+            Return True
 
         Else
             If keyData = Keys.F1 Then

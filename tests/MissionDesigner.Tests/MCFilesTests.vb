@@ -266,9 +266,13 @@ Public Class MCFilesTests
             frm.btnReplace.PerformClick()
             Assert.Equal("cog hog", frm.txtFile_Data.Text)
             Assert.True(Not frm.pnlReplace.Visible And frm.txtFile_Data.Enabled)
-            Press(frm, Keys.Control Or Keys.H)
+            ' A real Ctrl+H opens the panel without reaching the text box, where it is Backspace.
+            frm.txtFile_Data.Focus()
+            frm.txtFile_Data.SelectionStart = frm.txtFile_Data.TextLength
+            Type_Keys(frm.txtFile_Data, "^h")
             Assert.True(frm.pnlReplace.Visible)
-            Press(frm, Keys.Control Or Keys.H)
+            Assert.Equal("cog hog", frm.txtFile_Data.Text)
+            Type_Keys(frm, "^h")
             Assert.False(frm.pnlReplace.Visible)
 
             frm.txtFile_Data.SelectionStart = frm.txtFile_Data.TextLength
@@ -369,6 +373,23 @@ Public Class MCFilesTests
     ''' <summary>A key stroke as the form's key handling sees it.</summary>
     Private Shared Sub Press(ByVal frm As mcfiles, ByVal keyData As Keys)
         GetType(mcfiles).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {New Message(), keyData})
+    End Sub
+
+    ''' <summary>
+    ''' Keys typed into ctl through the X event queue and the message loop, as SendKeys types them
+    ''' into the active window; with no window manager there is no active window.
+    ''' </summary>
+    Private Shared Sub Type_Keys(ByVal ctl As Control, ByVal strKeys As String)
+        Dim keys As Queue = DirectCast(GetType(SendKeys).GetField("keys", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Queue)
+        GetType(SendKeys).GetMethod("Parse", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {strKeys})
+        GetType(SendKeys).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("SendInput", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {ctl.Handle, keys})
+        keys.Clear()
+        ' DoEvents skips the key handling of the forms; the message loop of Application.Run does not.
+        Using ctx As New ApplicationContext(), tmr As New Timer With {.Interval = 200}
+            AddHandler tmr.Tick, Sub() ctx.ExitThread()
+            tmr.Start()
+            Application.Run(ctx)
+        End Using
     End Sub
 
 #End Region
