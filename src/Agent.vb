@@ -137,9 +137,9 @@ Public Class agent
         If chkCreate_New_Person.Checked = False Then
             person_details_panel.Enabled = False
             lstPeople.Enabled = True
-            ' Reselecting the first row refills the disabled panel with an existing person's
-            ' details.
-            lstPeople.SelectedIndex = 0
+            ' Reselecting the first row, when there is one, refills the disabled panel with an
+            ' existing person's details.
+            If lstPeople.Items.Count > 0 Then lstPeople.SelectedIndex = 0
             lblDomain.Text = ""
         Else
             person_details_panel.Enabled = True

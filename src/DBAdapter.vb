@@ -173,6 +173,7 @@ Partial Public Module DBAdapter
         ' Opening once first turns a missing or locked file into False instead of an exception.
         Try
             Dim objTest As New System.IO.StreamReader(strFilepath)
+            objTest.Close()
         Catch
             Return False
         End Try

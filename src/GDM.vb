@@ -1070,7 +1070,7 @@ Module GDM
 
     ''' <summary>
     ''' Checks an address against both server and people emails. The cursor of each table that was
-    ''' walked is reset before returning True.
+    ''' walked is reset before returning.
     ''' </summary>
     Public Function IS_Email_Unique(ByVal strEmail_Address As String) As Boolean
 
@@ -1090,6 +1090,7 @@ Module GDM
         If Nav.db_Data_People("first") = True Then
             Do
                 If Data_People(idxData_People).strEMail_Address = strEmail_Address Then
+                    idxData_Servers = idxHalt
                     idxData_People = idxHalt2
                     Return False
                 End If

@@ -255,6 +255,7 @@ Partial Public Class mdesigner
             idxTarget_Company = idxData_Companies
         Else
             Message_Prompt("Generator Requires Target Company.", False, 1, False, True)
+            idxData_Companies = idxEntry : idxData_Servers = idxServer_Entry
             Exit Sub
         End If
 
@@ -270,6 +271,7 @@ Partial Public Class mdesigner
 
         If idxTarget_Server = -1 Then
             Message_Prompt("Generator Requires Target Server.", False, 1, False, True)
+            idxData_Companies = idxEntry : idxData_Servers = idxServer_Entry
             Exit Sub
         End If
 
@@ -562,11 +564,11 @@ Partial Public Class mdesigner
         If HAS_Embedded_Value.HAS_Embedded_Value(lstPool_Files.Text, "Modify ", False) Then
             ' A Modify file needs an insertion key that differs from the removal key, and at least
             ' one of the two set. If neither is set, nothing happens.
-            If txtInsertion_Key.Text = lstRemoval_Key.Text.Trim Then
+            If txtInsertion_Key.Text <> "" And txtInsertion_Key.Text = lstRemoval_Key.Text.Trim Then
                 MessageBox.Show("The Removal Key you have selected is identical to the Insertion Key", "Cannot Add File to MC List", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             Else
-                If (txtInsertion_Key.Text <> "") Or (lstRemoval_Key.SelectedIndex >= 0) Then
+                If (txtInsertion_Key.Text <> "") Or (lstRemoval_Key.SelectedIndex > 0) Then
                     ' Slot Count+1 is the slot of the entry about to be added.
                     strInsertion_Keys(lstMCFiles.Items.Count + 1) = txtInsertion_Key.Text.Trim
                     strRemoval_Keys(lstMCFiles.Items.Count + 1) = lstRemoval_Key.Text.Trim
@@ -595,6 +597,7 @@ Partial Public Class mdesigner
                 If HAS_Embedded_Value.HAS_Embedded_Value(lstPool_Files.Text, "Replacer ", False) Then lstPool_Files.Items.RemoveAt(lstPool_Files.SelectedIndex)
             Else
                 MessageBox.Show("There is no Replacer File to accompany the Replacee", "Missing Replacer", MessageBoxButtons.OK)
+                Download_File_Pool()
                 Exit Sub
             End If
             ' A pair takes two slots, so there must be at most 18 files already. For example, 18
@@ -610,6 +613,7 @@ Partial Public Class mdesigner
                 Append_MCFiles_List(intPair)
             Else
                 MessageBox.Show("You have selected the maximum ammount of Mission Critical files this Mission can contain.", "Maximum Reached", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Download_File_Pool()
                 Exit Sub
             End If
         Else

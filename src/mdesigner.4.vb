@@ -36,8 +36,8 @@ Partial Public Class mdesigner
 
         Store_MCF_Keys()
 
-        ' Key slots are numbered from 1 (SelectedIndex 0 gives slot 1), matching Tag1..Tag20 in
-        ' Fill_Loaded_MCFiles; no selection gives slot 0.
+        ' Key slots are numbered from 1 (SelectedIndex 0 gives slot 1), as Fill_Loaded_MCFiles
+        ' fills them; no selection gives slot 0.
         idxPrevious_MCF = CShort(lstMCFiles.SelectedIndex + 1)
 
 
@@ -255,37 +255,38 @@ Partial Public Class mdesigner
         If lstTarget_Company.Text <> "" Then
             If Search.db_Data_Companies(lstTarget_Company.Text, False, True) = True Then
                 ' The search is relied on to leave idxData_Companies on the found company, whose
-                ' four server slots are read below.
+                ' four server slots are read below. A server found goes to the list position it
+                ' takes, so an empty or unknown slot leaves no gap.
                 If Search.db_Data_Servers(Data_Companies(idxData_Companies).strServer1, False, True) = True Then
                     lstTarget_Server.Items.Add(Data_Servers(idxData_Servers).strName)
-                    strTarget_Server_IP(0) = Data_Servers(idxData_Servers).strWANIP_Address
+                    strTarget_Server_IP(lstTarget_Server.Items.Count - 1) = Data_Servers(idxData_Servers).strWANIP_Address
                 End If
 
                 If Search.db_Data_Servers(Data_Companies(idxData_Companies).strServer2, False, True) = True Then
                     lstTarget_Server.Items.Add(Data_Servers(idxData_Servers).strName)
-                    strTarget_Server_IP(1) = Data_Servers(idxData_Servers).strWANIP_Address
+                    strTarget_Server_IP(lstTarget_Server.Items.Count - 1) = Data_Servers(idxData_Servers).strWANIP_Address
                 End If
 
                 If Search.db_Data_Servers(Data_Companies(idxData_Companies).strServer3, False, True) = True Then
                     lstTarget_Server.Items.Add(Data_Servers(idxData_Servers).strName)
-                    strTarget_Server_IP(2) = Data_Servers(idxData_Servers).strWANIP_Address
+                    strTarget_Server_IP(lstTarget_Server.Items.Count - 1) = Data_Servers(idxData_Servers).strWANIP_Address
                 End If
 
                 If Search.db_Data_Servers(Data_Companies(idxData_Companies).strServer4, False, True) = True Then
                     lstTarget_Server.Items.Add(Data_Servers(idxData_Servers).strName)
-                    strTarget_Server_IP(3) = Data_Servers(idxData_Servers).strWANIP_Address
+                    strTarget_Server_IP(lstTarget_Server.Items.Count - 1) = Data_Servers(idxData_Servers).strWANIP_Address
                 End If
 
                 If strSelect_Item <> "" Then
                     shtCount = CShort(lstTarget_Server.Items.Count)
-                    For shtIndex = 0 To shtCount - 1
+                    For shtIndex = 0 To shtCount
                         If shtIndex < shtCount Then
                             ' The wanted server is matched by WAN IP, not by name; Load_Mission
                             ' passes the stored WAN IP.
                             If strTarget_Server_IP(shtIndex) = strSelect_Item Then
                                 lstTarget_Server.SelectedIndex = shtIndex
                             End If
-                        ElseIf strSelect_Item <> "" Then
+                        ElseIf lstTarget_Server.SelectedIndex = -1 Then
                             MessageBox.Show("Target Server " & strSelect_Item & " could not be found.")
                             lstTarget_Server.Text = ""
                             lstTarget_Server.SelectedIndex = -1
@@ -446,7 +447,7 @@ Partial Public Class mdesigner
             lstRemoval_Key.SelectedIndex = -1
         End If
 
-        If lstRemoval_Key.Items.Count = 0 Then
+        If lstRemoval_Key.Items.Count = 1 Then
             lstRemoval_Key.Enabled = False
         Else
             lstRemoval_Key.Enabled = True
@@ -457,166 +458,166 @@ Partial Public Class mdesigner
     Private Sub Fill_Loaded_MCFiles(ByVal Index As Int16)
 
         With Data_Missions(Index)
-            ' Tag N always fills key slot N; an empty tag or a failed search leaves that slot
-            ' alone and adds no list entry.
+            ' A file found fills the key slot of the list row it takes (row n-1, slot n); an
+            ' empty tag or a failed search adds no list entry and uses no slot.
             If .MCFiles.Tag1 <> "" Then
                 ' The search is relied on to leave idxData_MCFiles on the found file for
                 ' Append_MCFiles_List.
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag1, False, True) = True Then
-                    strInsertion_Keys(1) = .MCFiles.Insertion1
-                    strRemoval_Keys(1) = .MCFiles.Removal1
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion1
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal1
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag2 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag2, False, True) = True Then
-                    strInsertion_Keys(2) = .MCFiles.Insertion2
-                    strRemoval_Keys(2) = .MCFiles.Removal2
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion2
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal2
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag3 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag3, False, True) = True Then
-                    strInsertion_Keys(3) = .MCFiles.Insertion3
-                    strRemoval_Keys(3) = .MCFiles.Removal3
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion3
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal3
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag4 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag4, False, True) = True Then
-                    strInsertion_Keys(4) = .MCFiles.Insertion4
-                    strRemoval_Keys(4) = .MCFiles.Removal4
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion4
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal4
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag5 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag5, False, True) = True Then
-                    strInsertion_Keys(5) = .MCFiles.Insertion5
-                    strRemoval_Keys(5) = .MCFiles.Removal5
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion5
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal5
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag6 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag6, False, True) = True Then
-                    strInsertion_Keys(6) = .MCFiles.Insertion6
-                    strRemoval_Keys(6) = .MCFiles.Removal6
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion6
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal6
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag7 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag7, False, True) = True Then
-                    strInsertion_Keys(7) = .MCFiles.Insertion7
-                    strRemoval_Keys(7) = .MCFiles.Removal7
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion7
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal7
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag8 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag8, False, True) = True Then
-                    strInsertion_Keys(8) = .MCFiles.Insertion8
-                    strRemoval_Keys(8) = .MCFiles.Removal8
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion8
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal8
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag9 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag9, False, True) = True Then
-                    strInsertion_Keys(9) = .MCFiles.Insertion9
-                    strRemoval_Keys(9) = .MCFiles.Removal9
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion9
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal9
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag10 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag10, False, True) = True Then
-                    strInsertion_Keys(10) = .MCFiles.Insertion10
-                    strRemoval_Keys(10) = .MCFiles.Removal10
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion10
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal10
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag11 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag11, False, True) = True Then
-                    strInsertion_Keys(11) = .MCFiles.Insertion11
-                    strRemoval_Keys(11) = .MCFiles.Removal11
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion11
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal11
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag12 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag12, False, True) = True Then
-                    strInsertion_Keys(12) = .MCFiles.Insertion12
-                    strRemoval_Keys(12) = .MCFiles.Removal12
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion12
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal12
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag13 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag13, False, True) = True Then
-                    strInsertion_Keys(13) = .MCFiles.Insertion13
-                    strRemoval_Keys(13) = .MCFiles.Removal13
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion13
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal13
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag14 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag14, False, True) = True Then
-                    strInsertion_Keys(14) = .MCFiles.Insertion14
-                    strRemoval_Keys(14) = .MCFiles.Removal14
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion14
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal14
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag15 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag15, False, True) = True Then
-                    strInsertion_Keys(15) = .MCFiles.Insertion15
-                    strRemoval_Keys(15) = .MCFiles.Removal15
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion15
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal15
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag16 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag16, False, True) = True Then
-                    strInsertion_Keys(16) = .MCFiles.Insertion16
-                    strRemoval_Keys(16) = .MCFiles.Removal16
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion16
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal16
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag17 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag17, False, True) = True Then
-                    strInsertion_Keys(17) = .MCFiles.Insertion17
-                    strRemoval_Keys(17) = .MCFiles.Removal17
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion17
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal17
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag18 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag18, False, True) = True Then
-                    strInsertion_Keys(18) = .MCFiles.Insertion18
-                    strRemoval_Keys(18) = .MCFiles.Removal18
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion18
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal18
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag19 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag19, False, True) = True Then
-                    strInsertion_Keys(19) = .MCFiles.Insertion19
-                    strRemoval_Keys(19) = .MCFiles.Removal19
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion19
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal19
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If
 
             If .MCFiles.Tag20 <> "" Then
                 If Search.db_Data_MCFiles_Tags(.MCFiles.Tag20, False, True) = True Then
-                    strInsertion_Keys(20) = .MCFiles.Insertion20
-                    strRemoval_Keys(20) = .MCFiles.Removal20
+                    strInsertion_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Insertion20
+                    strRemoval_Keys(lstMCFiles.Items.Count + 1) = .MCFiles.Removal20
                     Append_MCFiles_List(idxData_MCFiles)
                 End If
             End If

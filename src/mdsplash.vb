@@ -922,9 +922,10 @@ Public Class mdsplash
                                 intBasecount += 840
 
                                 ' The export writes this marker when the body is longer than 840
-                                ' characters. The real body follows as "*" lines, which the Else
-                                ' branch below appends, so the marker must not stay in the data.
-                                If .strFile_Data = "[Long File Data]" Then .strFile_Data = ""
+                                ' characters. The real body follows as "*" lines: the first is read
+                                ' here, so the tag check below sees the file's tag, and the Else
+                                ' branch below appends the rest. The marker must not stay in the data.
+                                If .strFile_Data = "[Long File Data]" Then .strFile_Data = Mid(RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions), 2, 999)
 
 
                                 ' Files whose program relation carries the 8-character tag of a

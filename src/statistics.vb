@@ -245,6 +245,8 @@ Public Class statistics
                     ElseIf intCursor_Y + 1 = c Then
                         e.Graphics.FillRectangle(back, rect)
                     End If
+                    back.Dispose()
+                    fore.Dispose()
                 Next c
             Else
                 Dim fnt1 As Font
@@ -1583,15 +1585,15 @@ Public Class statistics
     End Function
 
     ''' <summary>
-    ''' Counts the groups whose string holds idx followed by a colon, as judged by
-    ''' HAS_Embedded_Value.
+    ''' Counts the groups whose string holds idx as one of its colon-separated fields, as judged
+    ''' by HAS_Embedded_Value.
     ''' </summary>
     Private Function Total_Groups(ByVal Groups As System.Array, ByVal idx As String) As Short
         Dim Total_Participants As Short
         Dim x As Short
         For x = 0 To Groups.GetLength(0) - 1
             If Groups(x) <> "" Then
-                If HAS_Embedded_Value.HAS_Embedded_Value(Groups(x), idx + ":", False) Then
+                If HAS_Embedded_Value.HAS_Embedded_Value(":" & Groups(x) & ":", ":" & idx & ":", False) Then
                     Total_Participants += 1
                 End If
             End If

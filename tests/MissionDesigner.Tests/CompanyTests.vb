@@ -461,6 +461,7 @@ Public Class CompanyTests
     Public Sub Create_New_Agent_saves_the_shown_portrait_account_and_city_phone()
         Dim first As Image = Nothing, shown As Image = Nothing, back As Image = Nothing
         Dim strAccount As String = "", strPhone As String = ""
+        Dim untick As Exception = Nothing
         Using ans As New Answers(), main As mdsplash = Start(), frm As New company()
             frm.Show()
             New_Company(frm, "Acme Holdings", "retail")
@@ -468,6 +469,9 @@ Public Class CompanyTests
             frm.btnEdit.PerformClick()
             ans.Answer = DialogResult.Yes
             ans.On(Of agent)(Sub(f) Later(f, Sub()
+                                                 ' With no people listed, unticking again leaves the list unselected.
+                                                 Raise(f.chkCreate_New_Person, "OnClick", EventArgs.Empty)
+                                                 untick = Record.Exception(Sub() Raise(f.chkCreate_New_Person, "OnClick", EventArgs.Empty))
                                                  Raise(f.chkCreate_New_Person, "OnClick", EventArgs.Empty)
                                                  f.txtAgent_Name.Text = "Zed Moore"
                                                  f.lstAgent_Location.SelectedItem = "Boston"
@@ -488,6 +492,7 @@ Public Class CompanyTests
             Assert.Empty(ans.Messages.Skip(1))
         End Using
 
+        Assert.Null(untick)
         Assert.NotSame(first, shown)
         Assert.Same(first, back)
         Assert.Matches("^\d{5}$", strAccount)
@@ -503,9 +508,12 @@ Public Class CompanyTests
     <Fact>
     Public Sub Create_New_Agent_refuses_an_email_already_in_use()
         Dim blnStayed As Boolean
+        Dim idxServer_After As Short
         Using ans As New Answers(), main As mdsplash = Start(), frm As New company()
             frm.Show()
             Add_Person("Dana Grant", "dana@daemon.net", 7)
+            Add_Server("Mail Hub", "10.1.1.1")
+            Add_Server("Web Front", "10.1.1.2")
             New_Company(frm, "Acme Holdings", "retail")
             Pick(frm, 0)
             frm.btnEdit.PerformClick()
@@ -515,13 +523,17 @@ Public Class CompanyTests
                                                  f.txtAgent_Name.Text = "Zed Moore"
                                                  f.txtAgent_Address.Text = "9 Elm Street"
                                                  f.txtAgent_EMail.Text = "dana"
+                                                 ' The check walks the servers too and puts their cursor back.
+                                                 idxData_Servers = 0
                                                  f.Close()
+                                                 idxServer_After = idxData_Servers
                                                  blnStayed = f.Visible
                                                  ans.Answer = DialogResult.No
                                                  f.Close()
                                              End Sub))
             frm.btnSelect_Agent1.PerformClick()
             Assert.True(blnStayed)
+            Assert.Equal(0S, idxServer_After)
             Assert.Contains("The E-mail address is already in use", ans.Messages)
             Assert.Equal("Acme Agent1", frm.btnSelect_Agent1.Text)
             Assert.False(Search.db_Data_People("Zed Moore"))

@@ -317,6 +317,8 @@ Public Class MCFilesTests
             Assert.Matches("^\[TAG\]\d{5}x\\ny\\n$", Data_MCFiles(Index_Of(Row_Of(frm, "c:\alpha.txt"))).strFile_Data)
             Assert.Matches("^\[TAG\]\d{5}z\\n$", Data_MCFiles(Index_Of(Row_Of(frm, "c:\beta.dat"))).strFile_Data)
         End Using
+        ' The files read are closed again: no handle keeps them locked.
+        File.Open(strDir & "alpha.txt", FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
 #Region "Helpers"

@@ -80,6 +80,13 @@ Public Class MainWindowTests
             Assert.Equal(strBefore, Records())
             Reread()
             Assert.Equal(strBefore, Records())
+
+            ' A stored file already holds the long file's tag: the imported one gets a new tag.
+            Fresh_Data()
+            Add_MCFile("old.bin", "d*gamma co", "[TAG]22222 old")
+            Import(frm, ans, strFile)
+            Assert.True(Search.db_Data_MCFiles("c:\docs\vault.bin", "m*alpha co"))
+            Assert.NotEqual("22222", Retrieve_MCFTag(idxData_MCFiles, True))
         End Using
     End Sub
 

@@ -135,6 +135,18 @@ Public Class MissionDesignerTests
             Assert.Equal("", blank.txtMission_Title.Text)
             Assert.Empty(ans.Messages)
         End Using
+
+        ' An empty first server slot and first tag: the server and the file's keys still line up.
+        Data_Companies(1).strServer1 = "" : Data_Companies(1).strServer2 = "10.0.0.5"
+        With Data_Missions(0).MCFiles
+            .Tag1 = "" : .Tag2 = "11111" : .Insertion2 = "balance=999" : .Removal2 = "balance=100"
+        End With
+        Using ans As New Answers(), frm = Open_Designer("Ledger tampering")
+            Assert.Equal("Zeta Main", frm.lstTarget_Server.Text)
+            frm.lstMCFiles.SelectedIndex = 0
+            Assert.Equal({"balance=100", "balance=999"}, {frm.lstRemoval_Key.Text, frm.txtInsertion_Key.Text})
+            Assert.Empty(ans.Messages)
+        End Using
     End Sub
 
     ' ---- Job 25: edit funder, target, server and the mission's files ----
