@@ -86,86 +86,26 @@ Partial Public Module DBControls
         ' goes on from the cursor. An empty or Nothing key finds nothing.
 
         Public Function db_Data_Companies(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
-            Dim Backup_Index As Short = idxData_Companies
-            If blnReset_Index Then
-                If Not Nav.db_Data_Companies("first") Then
-                    Exit Function
-                End If
-            End If
-            If strSearch_Key <> "" Then
-                strSearch_Key = strSearch_Key.ToLower
-                Do
-                    If Data_Companies(idxData_Companies).blnActive_Record AndAlso LCase(Data_Companies(idxData_Companies).strName) = strSearch_Key Then
-                        db_Data_Companies = True
-                    End If
-                Loop While Not db_Data_Companies AndAlso Nav.db_Data_Companies("next")
-            End If
-            If blnBackup_Index Then
-                idxData_Companies = Backup_Index
-            End If
+            Dim strKey As String = LCase(strSearch_Key)
+            Return Find(idxData_Companies, AddressOf Nav.db_Data_Companies, strSearch_Key, Function() Data_Companies(idxData_Companies).blnActive_Record AndAlso LCase(Data_Companies(idxData_Companies).strName) = strKey, blnBackup_Index, blnReset_Index)
         End Function
 
         Public Function db_Data_People(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
-            Dim Backup_Index As Short = idxData_People
-            If blnReset_Index Then
-                If Not Nav.db_Data_People("first") Then
-                    Exit Function
-                End If
-            End If
-            If strSearch_Key <> "" Then
-                strSearch_Key = strSearch_Key.ToLower
-                Do
-                    If Data_People(idxData_People).blnActive_Record AndAlso LCase(Data_People(idxData_People).strName) = strSearch_Key Then
-                        db_Data_People = True
-                    End If
-                Loop While Not db_Data_People AndAlso Nav.db_Data_People("next")
-            End If
-            If blnBackup_Index Then
-                idxData_People = Backup_Index
-            End If
+            Dim strKey As String = LCase(strSearch_Key)
+            Return Find(idxData_People, AddressOf Nav.db_Data_People, strSearch_Key, Function() Data_People(idxData_People).blnActive_Record AndAlso LCase(Data_People(idxData_People).strName) = strKey, blnBackup_Index, blnReset_Index)
         End Function
 
         Public Function db_Data_Missions(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
-            Dim Backup_Index As Short = idxData_Missions
-            If blnReset_Index Then
-                If Not Nav.db_Data_Missions("first") Then
-                    Exit Function
-                End If
-            End If
-            If strSearch_Key <> "" Then
-                strSearch_Key = strSearch_Key.ToLower
-                Do
-                    If Data_Missions(idxData_Missions).blnActive_Record AndAlso LCase(Data_Missions(idxData_Missions).strMission_Title) = strSearch_Key Then
-                        db_Data_Missions = True
-                    End If
-                Loop While Not db_Data_Missions AndAlso Nav.db_Data_Missions("next")
-            End If
-            If blnBackup_Index Then
-                idxData_Missions = Backup_Index
-            End If
+            Dim strKey As String = LCase(strSearch_Key)
+            Return Find(idxData_Missions, AddressOf Nav.db_Data_Missions, strSearch_Key, Function() Data_Missions(idxData_Missions).blnActive_Record AndAlso LCase(Data_Missions(idxData_Missions).strMission_Title) = strKey, blnBackup_Index, blnReset_Index)
         End Function
 
         ''' <summary>
         ''' Servers are keyed by WAN IP address.
         ''' </summary>
         Public Function db_Data_Servers(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
-            Dim Backup_Index As Short = idxData_Servers
-            If blnReset_Index Then
-                If Not Nav.db_Data_Servers("first") Then
-                    Exit Function
-                End If
-            End If
-            If strSearch_Key <> "" Then
-                strSearch_Key = strSearch_Key.ToLower
-                Do
-                    If Data_Servers(idxData_Servers).blnActive_Record AndAlso LCase(Data_Servers(idxData_Servers).strWANIP_Address) = strSearch_Key Then
-                        db_Data_Servers = True
-                    End If
-                Loop While Not db_Data_Servers AndAlso Nav.db_Data_Servers("next")
-            End If
-            If blnBackup_Index Then
-                idxData_Servers = Backup_Index
-            End If
+            Dim strKey As String = LCase(strSearch_Key)
+            Return Find(idxData_Servers, AddressOf Nav.db_Data_Servers, strSearch_Key, Function() Data_Servers(idxData_Servers).blnActive_Record AndAlso LCase(Data_Servers(idxData_Servers).strWANIP_Address) = strKey, blnBackup_Index, blnReset_Index)
         End Function
 
         ''' <summary>
@@ -173,48 +113,36 @@ Partial Public Module DBControls
         ''' relation equals strProgram_Relations, both compared trimmed.
         ''' </summary>
         Public Function db_Data_MCFiles(ByVal strSearch_Key As String, ByVal strProgram_Relations As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
-            Dim Backup_Index As Short = idxData_MCFiles
-            If blnReset_Index Then
-                If Not Nav.db_Data_MCFiles("first") Then
-                    Exit Function
-                End If
-            End If
-            If strSearch_Key <> "" Then
-                strSearch_Key = strSearch_Key.Trim.ToLower
-                strProgram_Relations = LCase(Trim(strProgram_Relations))
-                Do
-                    With Data_MCFiles(idxData_MCFiles)
-                        If .blnActive_Record AndAlso LCase(Trim(.strFile_Directory & .strFile_Name)) = strSearch_Key AndAlso LCase(Trim(.strProgram_Relations)) = strProgram_Relations Then
-                            db_Data_MCFiles = True
-                        End If
-                    End With
-                Loop While Not db_Data_MCFiles AndAlso Nav.db_Data_MCFiles("next")
-            End If
-            If blnBackup_Index Then
-                idxData_MCFiles = Backup_Index
-            End If
+            Dim strKey As String = LCase(Trim(strSearch_Key)), strRelations As String = LCase(Trim(strProgram_Relations))
+            Return Find(idxData_MCFiles, AddressOf Nav.db_Data_MCFiles, strSearch_Key,
+                        Function()
+                            With Data_MCFiles(idxData_MCFiles)
+                                Return .blnActive_Record AndAlso LCase(Trim(.strFile_Directory & .strFile_Name)) = strKey AndAlso LCase(Trim(.strProgram_Relations)) = strRelations
+                            End With
+                        End Function, blnBackup_Index, blnReset_Index)
         End Function
 
         ''' <summary>
         ''' strSearch_Key is the five digits of a tag, without the "[TAG]" header.
         ''' </summary>
         Public Function db_Data_MCFiles_Tags(ByVal strSearch_Key As String, Optional ByVal blnBackup_Index As Boolean = False, Optional ByVal blnReset_Index As Boolean = True) As Boolean
-            Dim Backup_Index As Short = idxData_MCFiles
-            If blnReset_Index Then
-                If Not Nav.db_Data_MCFiles("first") Then
-                    Exit Function
-                End If
-            End If
+            Return Find(idxData_MCFiles, AddressOf Nav.db_Data_MCFiles, strSearch_Key, Function() Data_MCFiles(idxData_MCFiles).blnActive_Record AndAlso Retrieve_MCFTag(idxData_MCFiles, True) = strSearch_Key, blnBackup_Index, blnReset_Index)
+        End Function
+
+        ''' <summary>
+        ''' The walk every search above shares. Move steps the table's cursor as Nav does ("first",
+        ''' "next") and IS_Match tests the record under it; idxCursor is that same cursor, put back
+        ''' for blnBackup_Index.
+        ''' </summary>
+        Private Function Find(ByRef idxCursor As Short, ByVal Move As Func(Of String, Boolean), ByVal strSearch_Key As String, ByVal IS_Match As Func(Of Boolean), ByVal blnBackup_Index As Boolean, ByVal blnReset_Index As Boolean) As Boolean
+            Dim Backup_Index As Short = idxCursor
+            If blnReset_Index AndAlso Not Move("first") Then Return False
             If strSearch_Key <> "" Then
                 Do
-                    If Data_MCFiles(idxData_MCFiles).blnActive_Record AndAlso Retrieve_MCFTag(idxData_MCFiles, True) = strSearch_Key Then
-                        db_Data_MCFiles_Tags = True
-                    End If
-                Loop While Not db_Data_MCFiles_Tags AndAlso Nav.db_Data_MCFiles("next")
+                    If IS_Match() Then Find = True
+                Loop While Not Find AndAlso Move("next")
             End If
-            If blnBackup_Index Then
-                idxData_MCFiles = Backup_Index
-            End If
+            If blnBackup_Index Then idxCursor = Backup_Index
         End Function
 
     End Class
