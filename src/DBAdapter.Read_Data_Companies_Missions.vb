@@ -14,7 +14,7 @@ Partial Public Module DBAdapter
         Public Function db_Data_Companies() As Boolean
             Dim oStreamReader As System.IO.StreamReader
             Dim line As String
-            Dim idx As Integer
+            Dim intPos As Integer
             Dim idxRecord As Short
 
             ' idxCurrent ends up equal to the record counter after the last record that was read.
@@ -27,121 +27,121 @@ Partial Public Module DBAdapter
             ' already end with one.
             oStreamReader = New System.IO.StreamReader(GDM.strDatabase_DIR & strData_Companies_FileName)
             ' The first line is a header and is kept as-is, not parsed as a record.
-            strData_Companies_Field_Headers = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+            strData_Companies_Field_Headers = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Companies_Recursions)
 
             Do While oStreamReader.Peek <> -1
-                line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
-                idx = 1
+                line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Companies_Recursions)
+                intPos = 1
                 ' Blank decoded lines are skipped and do not use a record slot.
                 If (line <> "") Then
                     Try
                         ' idxRecord is a Short that starts at 0 on every call. Writing always
                         ' begins at slot 0, and going past 32767 records throws, which fails the
                         ' load.
-                        GDM.Data_Companies(idxRecord).blnGame_Company = cint_to_bln(Mid(line, idx,
+                        GDM.Data_Companies(idxRecord).blnGame_Company = cint_to_bln(Mid(line, intPos,
                             3).Trim)
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).strName = Mid(line, idx, 30).Trim
-                        idx += 30
-                        GDM.Data_Companies(idxRecord).strSector = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strAgent1 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strAgent2 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strAgent3 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strServer1 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strServer2 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strServer3 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).strServer4 = Mid(line, idx, 20).Trim
-                        idx += 20
-                        GDM.Data_Companies(idxRecord).intAssets = Mid(line, idx, 10).Trim
-                        idx += 10
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).strName = Mid(line, intPos, 30).Trim
+                        intPos += 30
+                        GDM.Data_Companies(idxRecord).strSector = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strAgent1 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strAgent2 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strAgent3 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strServer1 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strServer2 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strServer3 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).strServer4 = Mid(line, intPos, 20).Trim
+                        intPos += 20
+                        GDM.Data_Companies(idxRecord).intAssets = Mid(line, intPos, 10).Trim
+                        intPos += 10
 
-                        GDM.Data_Companies(idxRecord).Aff1 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff2 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff3 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff4 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff5 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff6 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff7 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff8 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff9 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff10 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff11 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff12 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff13 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff14 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff15 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff16 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff17 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff18 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff19 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff20 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff21 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff22 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff23 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff24 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff25 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff26 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff27 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff28 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff29 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff30 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff31 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff32 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff33 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff34 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff35 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff36 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff37 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff38 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff39 = Mid(line, idx, 3).Trim
-                        idx += 3
-                        GDM.Data_Companies(idxRecord).Aff40 = Mid(line, idx, 3).Trim
-                        idx += 3
+                        GDM.Data_Companies(idxRecord).Aff1 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff2 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff3 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff4 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff5 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff6 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff7 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff8 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff9 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff10 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff11 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff12 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff13 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff14 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff15 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff16 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff17 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff18 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff19 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff20 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff21 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff22 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff23 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff24 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff25 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff26 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff27 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff28 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff29 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff30 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff31 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff32 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff33 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff34 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff35 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff36 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff37 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff38 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff39 = Mid(line, intPos, 3).Trim
+                        intPos += 3
+                        GDM.Data_Companies(idxRecord).Aff40 = Mid(line, intPos, 3).Trim
+                        intPos += 3
 
                         ' Marks the slot as filled only after every field has parsed.
                         GDM.Data_Companies(idxRecord).blnActive_Record = True
@@ -177,7 +177,7 @@ Partial Public Module DBAdapter
         Public Function db_Data_Missions() As Boolean
             Dim oStreamReader As System.IO.StreamReader
             Dim line As String
-            Dim idx As Integer
+            Dim intPos As Integer
             Dim idxRecord As Short
 
             idxCurrent = 0
@@ -187,11 +187,11 @@ Partial Public Module DBAdapter
             ' As with companies, the directory string must end with a separator.
             oStreamReader = New System.IO.StreamReader(GDM.strDatabase_DIR & strData_Missions_FileName)
             ' The header line is stored and never parsed as a mission.
-            strData_Missions_Field_Headers = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+            strData_Missions_Field_Headers = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
 
             Do While oStreamReader.Peek <> -1
-                line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
-                idx = 1
+                line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
+                intPos = 1
                 If (line <> "") Then
                     ' Three elements (indexes 0 to 2) for tag, insertion and removal. The array is
                     ' declared inside the loop, so each line starts with a fresh one.
@@ -201,54 +201,54 @@ Partial Public Module DBAdapter
                         ' most recently. Any other non-blank line starts a new mission record that
                         ' spans six physical lines.
                         If Mid(line, 1, 1) <> "*" Then
-                            GDM.Data_Missions(idxRecord).blnGame_Mission = cint_to_bln(Mid(line, idx, 2).
+                            GDM.Data_Missions(idxRecord).blnGame_Mission = cint_to_bln(Mid(line, intPos, 2).
                                 Trim)
-                            idx += 2
-                            GDM.Data_Missions(idxRecord).strFunded_By = Mid(line, idx, 30).Trim
-                            idx += 30
-                            GDM.Data_Missions(idxRecord).strTarget_Company = Mid(line, idx, _
+                            intPos += 2
+                            GDM.Data_Missions(idxRecord).strFunded_By = Mid(line, intPos, 30).Trim
+                            intPos += 30
+                            GDM.Data_Missions(idxRecord).strTarget_Company = Mid(line, intPos, _
                                 30).Trim
-                            idx += 30
-                            GDM.Data_Missions(idxRecord).strTarget_Server_WANIP = Mid(line, idx, 15).
+                            intPos += 30
+                            GDM.Data_Missions(idxRecord).strTarget_Server_WANIP = Mid(line, intPos, 15).
                                 Trim
                             ' Only 15 characters are taken for the address, but the field is 20
                             ' wide. The cursor therefore moves 20, and the next field starts at
                             ' column 83 rather than 78.
-                            idx += 20
-                            GDM.Data_Missions(idxRecord).intFunder_Trust_Earned = Mid(line, idx, 2).
+                            intPos += 20
+                            GDM.Data_Missions(idxRecord).intFunder_Trust_Earned = Mid(line, intPos, 2).
                                 Trim
-                            idx += 2
-                            GDM.Data_Missions(idxRecord).intTarget_Trust_Lost = Mid(line, idx, 2).Trim
-                            idx += 2
-                            GDM.Data_Missions(idxRecord).intTarget_Market_Loss = Mid(line, idx, 2).Trim
-                            idx += 2
-                            GDM.Data_Missions(idxRecord).strMission_Title = Mid(line, idx, 60).Trim
-                            idx += 60
-                            GDM.Data_Missions(idxRecord).intMission_Payment = Mid(line, idx, 5).Trim
-                            idx += 5
-                            GDM.Data_Missions(idxRecord).intMission_Deadline = Mid(line, idx, 5).Trim
-                            idx += 5
-                            GDM.Data_Missions(idxRecord).intMin_Funder_Trust = Mid(line, idx, 5).Trim
-                            idx += 5
-                            GDM.Data_Missions(idxRecord).blnWhen_Server_Destroyed = cint_to_bln(Mid(line, idx, 1).
+                            intPos += 2
+                            GDM.Data_Missions(idxRecord).intTarget_Trust_Lost = Mid(line, intPos, 2).Trim
+                            intPos += 2
+                            GDM.Data_Missions(idxRecord).intTarget_Market_Loss = Mid(line, intPos, 2).Trim
+                            intPos += 2
+                            GDM.Data_Missions(idxRecord).strMission_Title = Mid(line, intPos, 60).Trim
+                            intPos += 60
+                            GDM.Data_Missions(idxRecord).intMission_Payment = Mid(line, intPos, 5).Trim
+                            intPos += 5
+                            GDM.Data_Missions(idxRecord).intMission_Deadline = Mid(line, intPos, 5).Trim
+                            intPos += 5
+                            GDM.Data_Missions(idxRecord).intMin_Funder_Trust = Mid(line, intPos, 5).Trim
+                            intPos += 5
+                            GDM.Data_Missions(idxRecord).blnWhen_Server_Destroyed = cint_to_bln(Mid(line, intPos, 1).
                                 Trim)
-                            idx += 1
-                            GDM.Data_Missions(idxRecord).blnWhen_Server_Taken_Offline = cint_to_bln(Mid(line, idx, 1).
+                            intPos += 1
+                            GDM.Data_Missions(idxRecord).blnWhen_Server_Taken_Offline = cint_to_bln(Mid(line, intPos, 1).
                                 Trim)
-                            idx += 1
-                            GDM.Data_Missions(idxRecord).blnWhen_MCFiles_Dealt = cint_to_bln(Mid(line, idx, 1).
+                            intPos += 1
+                            GDM.Data_Missions(idxRecord).blnWhen_MCFiles_Dealt = cint_to_bln(Mid(line, intPos, 1).
                                 Trim)
-                            idx += 1
-                            GDM.Data_Missions(idxRecord).strContinued_Mission = Mid(line, idx, 60).Trim
-                            idx += 60
-                            GDM.Data_Missions(idxRecord).strRetaliation_Mission = Mid(line, idx, 60).Trim
-                            idx += 60
+                            intPos += 1
+                            GDM.Data_Missions(idxRecord).strContinued_Mission = Mid(line, intPos, 60).Trim
+                            intPos += 60
+                            GDM.Data_Missions(idxRecord).strRetaliation_Mission = Mid(line, intPos, 60).Trim
+                            intPos += 60
 
                             ' The five text lines after the fixed-width line are read inside this
                             ' same iteration, in this order: briefing, success broadcast, failure
                             ' broadcast, success e-mail and failure e-mail. Reordering these reads
                             ' would swap the texts between fields.
-                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
                             ' The literal "[NULL]" marks an empty text, so a blank text is never
                             ' written as an empty line in the file.
                             If line <> "[NULL]" Then
@@ -257,28 +257,28 @@ Partial Public Module DBAdapter
                                 GDM.Data_Missions(idxRecord).strBriefing = ""
                             End If
 
-                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
                             If line <> "[NULL]" Then
                                 GDM.Data_Missions(idxRecord).strBroadcast_Successfull = line
                             Else
                                 GDM.Data_Missions(idxRecord).strBroadcast_Successfull = ""
                             End If
 
-                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
                             If line <> "[NULL]" Then
                                 GDM.Data_Missions(idxRecord).strBroadcast_Failure = line
                             Else
                                 GDM.Data_Missions(idxRecord).strBroadcast_Failure = ""
                             End If
 
-                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
                             If line <> "[NULL]" Then
                                 GDM.Data_Missions(idxRecord).strEMail_Successfull = line
                             Else
                                 GDM.Data_Missions(idxRecord).strEMail_Successfull = ""
                             End If
 
-                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), 3)
+                            line = GDM.RFE.Decrypt(oStreamReader.ReadLine(), intData_Missions_Recursions)
                             If line <> "[NULL]" Then
                                 GDM.Data_Missions(idxRecord).strEMail_Failure = line
                             Else

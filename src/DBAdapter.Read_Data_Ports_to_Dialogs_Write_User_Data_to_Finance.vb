@@ -7,7 +7,7 @@ Partial Public Module DBAdapter
 		Public Function db_Data_Ports() As Boolean
 
 			Dim fsrIn As IO.StreamReader
-			Dim intLine As Integer, strLine As String, idxVal As Short
+			Dim intPos As Integer, strLine As String, idxVal As Short
 
 			' idxVal restarts at 0 on each call, but the record counters are only ever incremented
 			' here. A second load adds to the previous counts.
@@ -17,24 +17,24 @@ Partial Public Module DBAdapter
 			' The header row is read with the same key as the data rows. A file must be read with
 			' the key it was written with: 3 here, 2 for presets and dialogs, 1 for mission files.
 			fsrIn = New IO.StreamReader(strDatabase_DIR & strData_Ports_FileName)
-			strData_Ports_Field_Headers = RFE.Decrypt(fsrIn.ReadLine, 3)
+			strData_Ports_Field_Headers = RFE.Decrypt(fsrIn.ReadLine, intData_Ports_Recursions)
 			Do While fsrIn.Peek <> -1
-				strLine = RFE.Decrypt(fsrIn.ReadLine(), 3)
+				strLine = RFE.Decrypt(fsrIn.ReadLine(), intData_Ports_Recursions)
 
 				' Fixed-width row: name in columns 1-30, port in 31-40, level in 41-50, type in
 				' 51-60. Mid returns "" past the end of a short line, so missing trailing fields
 				' come back empty.
-				intLine = 1
+				intPos = 1
 				If strLine <> "" Then
 					Try
-						Data_Ports(idxVal).strName = Mid(strLine, intLine, 30).Trim()
-						intLine += 30
-						Data_Ports(idxVal).intPort = Mid(strLine, intLine, 10).Trim()
-						intLine += 10
-						Data_Ports(idxVal).intLevel = Mid(strLine, intLine, 10).Trim()
-						intLine += 10
-						Data_Ports(idxVal).intType = Mid(strLine, intLine, 10).Trim()
-						intLine += 10
+						Data_Ports(idxVal).strName = Mid(strLine, intPos, 30).Trim()
+						intPos += 30
+						Data_Ports(idxVal).intPort = Mid(strLine, intPos, 10).Trim()
+						intPos += 10
+						Data_Ports(idxVal).intLevel = Mid(strLine, intPos, 10).Trim()
+						intPos += 10
+						Data_Ports(idxVal).intType = Mid(strLine, intPos, 10).Trim()
+						intPos += 10
 						Data_Ports(idxVal).blnActive_Record = True
 
 						idxVal += 1
@@ -68,9 +68,9 @@ Partial Public Module DBAdapter
 			If Test_Filepath(strData_File_Presets_FileName) = False Then Return False
 
 			fsrIn = New IO.StreamReader(strDatabase_DIR & strData_File_Presets_FileName)
-			strData_File_Presets_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), 2)
+			strData_File_Presets_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), intData_File_Presets_Recursions)
 			Do While fsrIn.Peek <> -1
-				strLine = RFE.Decrypt(fsrIn.ReadLine(), 2)
+				strLine = RFE.Decrypt(fsrIn.ReadLine(), intData_File_Presets_Recursions)
 
 				If strLine <> "" Then
 					Try
@@ -125,9 +125,9 @@ Partial Public Module DBAdapter
 			If Test_Filepath(strData_MCFiles_FileName) = False Then Return False
 
 			fsrIn = New IO.StreamReader(strDatabase_DIR & strData_MCFiles_FileName)
-			strData_MCFiles_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), 1)
+			strData_MCFiles_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), intData_MCFiles_Recursions)
 			Do While fsrIn.Peek <> -1
-				strLine = RFE.Decrypt(fsrIn.ReadLine(), 1)
+				strLine = RFE.Decrypt(fsrIn.ReadLine(), intData_MCFiles_Recursions)
 
 				If strLine <> "" Then
 					Try
@@ -170,31 +170,31 @@ Partial Public Module DBAdapter
 		Public Function db_Data_Virus() As Boolean
 
 			Dim fsrIn As IO.StreamReader
-			Dim intLine As Integer, strLine As String, idxVal As Short
+			Dim intPos As Integer, strLine As String, idxVal As Short
 
 			idxCurrent = 0
 			If Test_Filepath(strData_Virus_FileName) = False Then Return False
 
 			fsrIn = New IO.StreamReader(strDatabase_DIR & strData_Virus_FileName)
-			strData_Virus_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), 3)
+			strData_Virus_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), intData_Virus_Recursions)
 			Do While fsrIn.Peek <> -1
-				strLine = RFE.Decrypt(fsrIn.ReadLine(), 3)
+				strLine = RFE.Decrypt(fsrIn.ReadLine(), intData_Virus_Recursions)
 
 				' Fixed-width row: alias 20, malice 10, price 10, class 5, description 800, for
 				' 845 columns in all.
-				intLine = 1
+				intPos = 1
 				If strLine <> "" Then
 					Try
-						Data_Virus(idxVal).strAlias = Mid(strLine, intLine, 20).Trim()
-						intLine += 20
-						Data_Virus(idxVal).intMalice = Mid(strLine, intLine, 10).Trim()
-						intLine += 10
-						Data_Virus(idxVal).intPrice = Mid(strLine, intLine, 10).Trim()
-						intLine += 10
-						Data_Virus(idxVal).intClass = Mid(strLine, intLine, 5).Trim()
-						intLine += 5
-						Data_Virus(idxVal).strDescription = Mid(strLine, intLine, 800).Trim()
-						intLine += 800
+						Data_Virus(idxVal).strAlias = Mid(strLine, intPos, 20).Trim()
+						intPos += 20
+						Data_Virus(idxVal).intMalice = Mid(strLine, intPos, 10).Trim()
+						intPos += 10
+						Data_Virus(idxVal).intPrice = Mid(strLine, intPos, 10).Trim()
+						intPos += 10
+						Data_Virus(idxVal).intClass = Mid(strLine, intPos, 5).Trim()
+						intPos += 5
+						Data_Virus(idxVal).strDescription = Mid(strLine, intPos, 800).Trim()
+						intPos += 800
 						Data_Virus(idxVal).blnActive_Record = True
 
 						idxVal += 1
@@ -216,31 +216,31 @@ Partial Public Module DBAdapter
 		Public Function db_Data_Help() As Boolean
 
 			Dim fsrIn As IO.StreamReader
-			Dim intLine As Integer, strLine As String, idxVal As Short
+			Dim intPos As Integer, strLine As String, idxVal As Short
 
 			idxCurrent = 0
 			If Test_Filepath(strData_Help_FileName) = False Then Return False
 
 			fsrIn = New IO.StreamReader(strDatabase_DIR & strData_Help_FileName)
-			strData_Help_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), 3)
+			strData_Help_Field_Headers = RFE.Decrypt(fsrIn.ReadLine(), intData_Help_Recursions)
 			Do While fsrIn.Peek <> -1
-				strLine = RFE.Decrypt(fsrIn.ReadLine(), 3)
+				strLine = RFE.Decrypt(fsrIn.ReadLine(), intData_Help_Recursions)
 
 				' Fixed-width row: type 10, subject 30, assistant dialog 60, topic 30, help data
 				' 850, for 980 columns in all.
-				intLine = 1
+				intPos = 1
 				If strLine <> "" Then
 					Try
-						Data_Help(idxVal).strType = Mid(strLine, intLine, 10).Trim()
-						intLine += 10
-						Data_Help(idxVal).strSubject = Mid(strLine, intLine, 30).Trim()
-						intLine += 30
-						Data_Help(idxVal).strAssistant_Dialog = Mid(strLine, intLine, 60).Trim()
-						intLine += 60
-						Data_Help(idxVal).strTopic = Mid(strLine, intLine, 30).Trim()
-						intLine += 30
-						Data_Help(idxVal).strHelp_Data = Mid(strLine, intLine, 850).Trim()
-						intLine += 850
+						Data_Help(idxVal).strType = Mid(strLine, intPos, 10).Trim()
+						intPos += 10
+						Data_Help(idxVal).strSubject = Mid(strLine, intPos, 30).Trim()
+						intPos += 30
+						Data_Help(idxVal).strAssistant_Dialog = Mid(strLine, intPos, 60).Trim()
+						intPos += 60
+						Data_Help(idxVal).strTopic = Mid(strLine, intPos, 30).Trim()
+						intPos += 30
+						Data_Help(idxVal).strHelp_Data = Mid(strLine, intPos, 850).Trim()
+						intPos += 850
 						Data_Help(idxVal).blnActive_Record = True
 
 						idxVal += 1
@@ -304,7 +304,7 @@ Partial Public Module DBAdapter
 			fsrIn = New IO.StreamReader(strDatabase_DIR & strData_Dialogs_FileName)
 			' This file has no header line. Every line is decrypted with key 2.
 			Do While fsrIn.Peek <> -1
-				strLine = RFE.Decrypt(fsrIn.ReadLine(), 2)
+				strLine = RFE.Decrypt(fsrIn.ReadLine(), intData_Dialogs_Recursions)
 
 				Try
 					' Blank lines and lines starting with "[" are skipped and do not count as
@@ -372,7 +372,7 @@ Partial Public Module DBAdapter
 
 			idxUser_Data = 0
 			fswOut = New IO.StreamWriter(strDatabase_DIR & strUser_Data_FileName)
-			fswOut.WriteLine(RFE.Encrypt(strUser_Data_Field_Headers, 20))
+			fswOut.WriteLine(RFE.Encrypt(strUser_Data_Field_Headers, intUser_Data_Recursions))
 			' Do...Loop Until runs the body before the test, so User_Data must have at least one
 			' element. The index is reset to 0 afterwards.
 			Do
@@ -411,7 +411,7 @@ Partial Public Module DBAdapter
 						strDataLine &= User_Data(idxUser_Data).strSkin_Path
 					End If
 					' User data and PC rows use key 20, and their header must use the same key.
-					fswOut.WriteLine(RFE.Encrypt(strDataLine, 20))
+					fswOut.WriteLine(RFE.Encrypt(strDataLine, intUser_Data_Recursions))
 				End If
 				idxUser_Data += 1
 			Loop Until idxUser_Data = User_Data.GetLength(0)
@@ -426,7 +426,7 @@ Partial Public Module DBAdapter
 
 			idxUser_PC = 0
 			fswOut = New IO.StreamWriter(strDatabase_DIR & strUser_PC_FileName)
-			fswOut.WriteLine(RFE.Encrypt(strUser_PC_Field_Headers, 20))
+			fswOut.WriteLine(RFE.Encrypt(strUser_PC_Field_Headers, intUser_PC_Recursions))
 			Do
 				If User_PC(idxUser_PC).blnActive_Record = True Then
 					strDataLine = ""
@@ -441,7 +441,7 @@ Partial Public Module DBAdapter
 					strDataLine &= Inflate(User_PC(idxUser_PC).intBandwidth, 10, False, " "c)
 					strDataLine &= Inflate(User_PC(idxUser_PC).strIP, 15, False, " "c)
 					strDataLine &= Inflate(User_PC(idxUser_PC).blnFirewall, 10, False, " "c)
-					fswOut.WriteLine(RFE.Encrypt(strDataLine, 20))
+					fswOut.WriteLine(RFE.Encrypt(strDataLine, intUser_PC_Recursions))
 				End If
 				idxUser_PC += 1
 			Loop Until idxUser_PC = User_PC.GetLength(0)
@@ -457,7 +457,7 @@ Partial Public Module DBAdapter
 			idxUser_Finance = 0
 			fswOut = New IO.StreamWriter(strDatabase_DIR & strUser_Finance_FileName)
 			' Finance uses key 3, not the 20 used for user data and PC files.
-			fswOut.WriteLine(RFE.Encrypt(strUser_Finance_Field_Headers, 3))
+			fswOut.WriteLine(RFE.Encrypt(strUser_Finance_Field_Headers, intUser_Finance_Recursions))
 			Do
 				If User_Finance(idxUser_Finance).blnActive_Record = True Then
 					strDataLine = ""
@@ -468,7 +468,7 @@ Partial Public Module DBAdapter
 					strDataLine &= Inflate(User_Finance(idxUser_Finance).strContactNumber, 10, False, " "c)
 					strDataLine &= Inflate(User_Finance(idxUser_Finance).intAmount, 10, False, " "c)
 					strDataLine &= Inflate(User_Finance(idxUser_Finance).strTimeDate, 20, False, " "c)
-					fswOut.WriteLine(RFE.Encrypt(strDataLine, 3))
+					fswOut.WriteLine(RFE.Encrypt(strDataLine, intUser_Finance_Recursions))
 				End If
 				idxUser_Finance += 1
 			Loop Until idxUser_Finance = User_Finance.GetLength(0)

@@ -28,11 +28,11 @@ Partial Public Module DBAdapter
             Dim srdUser_Servers As New StreamReader(strDatabase_DIR & strUser_Servers_FileName)
 
             ' READ RECORD FIELD HEADERS
-            strUser_Servers_Field_Headers = RFE.Decrypt(srdUser_Servers.ReadLine, 1)
+            strUser_Servers_Field_Headers = RFE.Decrypt(srdUser_Servers.ReadLine, intUser_Servers_Recursions)
 
             ' READ VALUES
             While srdUser_Servers.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdUser_Servers.ReadLine, 1)
+                Dim strRecord As String = RFE.Decrypt(srdUser_Servers.ReadLine, intUser_Servers_Recursions)
                 ' Lines that are blank after decryption are skipped and take no slot.
                 If strRecord <> "" Then
                     Dim strFields(100) As String
@@ -144,11 +144,11 @@ Partial Public Module DBAdapter
             Dim srdUser_News As New StreamReader(strDatabase_DIR & strUser_News_FileName)
 
             ' READ RECORD FIELD HEADERS
-            strUser_News_Field_Headers = RFE.Decrypt(srdUser_News.ReadLine, 3)
+            strUser_News_Field_Headers = RFE.Decrypt(srdUser_News.ReadLine, intUser_News_Recursions)
 
             ' READ VALUES
             While srdUser_News.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdUser_News.ReadLine, 3)
+                Dim strRecord As String = RFE.Decrypt(srdUser_News.ReadLine, intUser_News_Recursions)
                 If strRecord <> "" Then
                     Dim strFields(4) As String
                     Try
@@ -204,11 +204,11 @@ Partial Public Module DBAdapter
             Dim srdData_People As New StreamReader(strDatabase_DIR & strData_People_FileName)
 
             ' READ RECORD FIELD HEADERS
-            strData_People_Field_Headers = RFE.Decrypt(srdData_People.ReadLine, 2)
+            strData_People_Field_Headers = RFE.Decrypt(srdData_People.ReadLine, intData_People_Recursions)
 
             ' READ VALUES
             While srdData_People.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdData_People.ReadLine, 2)
+                Dim strRecord As String = RFE.Decrypt(srdData_People.ReadLine, intData_People_Recursions)
                 If strRecord <> "" Then
                     Try
                         If Parse_to_Array(strRecord, strFields, "§") Then
@@ -243,12 +243,11 @@ Partial Public Module DBAdapter
             Dim srdData_Computers As New StreamReader(strDatabase_DIR & strData_Computers_FileName)
 
             ' READ RECORD FIELD HEADERS
-            strData_Computers_Field_Headers = RFE.Decrypt(srdData_Computers.ReadLine, 3)
+            strData_Computers_Field_Headers = RFE.Decrypt(srdData_Computers.ReadLine, intData_Computers_Recursions)
 
             ' READ VALUES
             While srdData_Computers.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdData_Computers.ReadLine, 3)
-                Dim intCurrPos As Integer = 1
+                Dim strRecord As String = RFE.Decrypt(srdData_Computers.ReadLine, intData_Computers_Recursions)
                 If strRecord <> "" Then
                     Try
                         If Parse_to_Array(strRecord, strFields, "|") Then
@@ -298,11 +297,11 @@ Partial Public Module DBAdapter
             If Not Test_Filepath(strData_Hardware_FileName) Then Return False
             Dim srdData_Hardware As New StreamReader(strDatabase_DIR & strData_Hardware_FileName)
             'READ RECORD FIELD HEADERS
-            strData_Hardware_Field_Headers = RFE.Decrypt(srdData_Hardware.ReadLine, 3)
+            strData_Hardware_Field_Headers = RFE.Decrypt(srdData_Hardware.ReadLine, intData_Hardware_Recursions)
 
             ' READ VALUES
             While srdData_Hardware.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdData_Hardware.ReadLine, 3)
+                Dim strRecord As String = RFE.Decrypt(srdData_Hardware.ReadLine, intData_Hardware_Recursions)
                 ' Mid positions are 1-based, and each step advances by the width just read, so
                 ' changing one width shifts every later column.
                 Dim intCurrPos As Integer = 1
@@ -358,11 +357,11 @@ Partial Public Module DBAdapter
             Dim srdData_Buildings As New StreamReader(strDatabase_DIR & strData_Buildings_FileName)
 
             ' READ RECORD FIELD HEADERS
-            strData_Buildings_Field_Headers = RFE.Decrypt(srdData_Buildings.ReadLine, 3)
+            strData_Buildings_Field_Headers = RFE.Decrypt(srdData_Buildings.ReadLine, intData_Buildings_Recursions)
 
             ' READ VALUES
             While srdData_Buildings.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdData_Buildings.ReadLine, 3)
+                Dim strRecord As String = RFE.Decrypt(srdData_Buildings.ReadLine, intData_Buildings_Recursions)
                 Dim intCurrPos As Integer = 1
                 If strRecord <> "" Then
                     Try
@@ -412,11 +411,11 @@ Partial Public Module DBAdapter
             Dim srdData_Servers As New StreamReader(strDatabase_DIR & strData_Servers_FileName)
 
             ' READ RECORD FIELD HEADERS
-            strData_Servers_Field_Headers = RFE.Decrypt(srdData_Servers.ReadLine, 3)
+            strData_Servers_Field_Headers = RFE.Decrypt(srdData_Servers.ReadLine, intData_Servers_Recursions)
 
             ' READ VALUES
             While srdData_Servers.Peek <> -1
-                Dim strRecord As String = RFE.Decrypt(srdData_Servers.ReadLine, 3)
+                Dim strRecord As String = RFE.Decrypt(srdData_Servers.ReadLine, intData_Servers_Recursions)
                 Dim intCurrPos As Integer = 1
                 If strRecord <> "" Then
                     Try

@@ -21,7 +21,7 @@ Partial Public Module DBAdapter
             strUser_Finance_Field_Headers = strUser_Finance_Field_Headers & GDM.Inflate("TimeDate", 20, False, " "c)  'Time & Date Logged
             ' Encrypt gets 3 here. This value is not the same in every method of this class, so
             ' keep each file's own value when copying a method as a template.
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Finance_Field_Headers, 3)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Finance_Field_Headers, intUser_Finance_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Datatbase For Users
 
@@ -70,7 +70,7 @@ Partial Public Module DBAdapter
             strUser_Virus_Field_Headers = strUser_Virus_Field_Headers & GDM.Inflate("Total", 5, False, " "c)
             strUser_Virus_Field_Headers = strUser_Virus_Field_Headers & GDM.Inflate("Upgrd", 5, False, " "c)
 
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Virus_Field_Headers, 3)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Virus_Field_Headers, intUser_Virus_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Datatbase For Users
 
@@ -87,7 +87,7 @@ Partial Public Module DBAdapter
             strUser_Hardware_Field_Headers = strUser_Hardware_Field_Headers & GDM.Inflate("Concealability", 5, False, " "c)
             strUser_Hardware_Field_Headers = strUser_Hardware_Field_Headers & GDM.Inflate("Space", 5, False, " "c)
 
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Hardware_Field_Headers, 3)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Hardware_Field_Headers, intUser_Hardware_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Datatbase For Users
 
@@ -153,7 +153,7 @@ Partial Public Module DBAdapter
             strUser_Companies_Field_Headers = strUser_Companies_Field_Headers & GDM.Inflate("38", 3, False, " "c)
             strUser_Companies_Field_Headers = strUser_Companies_Field_Headers & GDM.Inflate("39", 3, False, " "c)
             strUser_Companies_Field_Headers = strUser_Companies_Field_Headers & GDM.Inflate("40", 3, False, " "c)
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Companies_Field_Headers, 3)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Companies_Field_Headers, intUser_Companies_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Databas
 
@@ -171,7 +171,7 @@ Partial Public Module DBAdapter
 
             ' Encrypt gets 2 here, unlike the 3 used for the finance, virus, hardware, companies,
             ' missions and news files.
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_QUE_Field_Headers, 2)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_QUE_Field_Headers, intUser_QUE_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Database For Users
 
@@ -196,7 +196,7 @@ Partial Public Module DBAdapter
             ' label starts at offset 111.
             strUser_File_Archive_Field_Headers = strUser_File_Archive_Field_Headers & "strFile_Data   840 CHARACTERS RESERVED FOR THIS FIELD"
             ' Encrypt gets 1 here, the same value the servers file uses.
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_File_Archive_Field_Headers, 1)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_File_Archive_Field_Headers, intUser_File_Archive_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Datatbase For Users
 
@@ -232,7 +232,7 @@ Partial Public Module DBAdapter
             strUser_Servers_Field_Headers = strUser_Servers_Field_Headers & GDM.Inflate("Running Ports", 30, False, " "c)
             strUser_Servers_Field_Headers = strUser_Servers_Field_Headers & GDM.Inflate("Times Hacked", 15, False, " "c)
 
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Servers_Field_Headers, 1)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Servers_Field_Headers, intUser_Servers_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Datatbase For Users
 
@@ -264,7 +264,7 @@ Partial Public Module DBAdapter
             strUser_Missions_Field_Headers = strUser_Missions_Field_Headers & GDM.Inflate("To be Continued Mission", 60, False, " "c)
             strUser_Missions_Field_Headers = strUser_Missions_Field_Headers & GDM.Inflate("Retaliation", 60, False, " "c) ' recall retaliation mission 
 
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Missions_Field_Headers, 3)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_Missions_Field_Headers, intUser_Missions_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Database For Users
 
@@ -281,7 +281,7 @@ Partial Public Module DBAdapter
             strUser_News_Field_Headers = strUser_News_Field_Headers & "Newspaper   " 'Where the news came From to Display
             strUser_News_Field_Headers = strUser_News_Field_Headers & ">> Content" ' content of the news.... 
 
-            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_News_Field_Headers, 3)) 'Write The Field Names Encrypted "Just so no one tampers with it"
+            FileStrWriter.WriteLine(GDM.RFE.Encrypt(strUser_News_Field_Headers, intUser_News_Recursions)) 'Write The Field Names Encrypted "Just so no one tampers with it"
             FileStrWriter.Close()
         End Sub 'Creates a Database For Users
     End Class

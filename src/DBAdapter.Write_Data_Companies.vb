@@ -25,7 +25,7 @@ Partial Public Module DBAdapter
             Dim objWriter As New StreamWriter(GDM.strDatabase_DIR & strData_Companies_FileName)
             ' The header line goes through the same Encrypt call and argument as every record
             ' line.
-            objWriter.WriteLine(GDM.RFE.Encrypt(DBAdapter.strData_Companies_Field_Headers, 3))
+            objWriter.WriteLine(GDM.RFE.Encrypt(DBAdapter.strData_Companies_Field_Headers, intData_Companies_Recursions))
             Do
                 ' Inactive slots are skipped but still advance the index below.
                 If GDM.Data_Companies(GDM.idxData_Companies).blnActive_Record Then
@@ -90,7 +90,7 @@ Partial Public Module DBAdapter
                     strLine &= GDM.Inflate.Inflate(CStr(GDM.Data_Companies(GDM.idxData_Companies).Aff40), 3, False, " "c)
                     ' Each record is encrypted whole after it is assembled, so the field widths
                     ' apply to the plain text, not to the stored line.
-                    objWriter.WriteLine(GDM.RFE.Encrypt(strLine, 3))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(strLine, intData_Companies_Recursions))
                 End If
                 ' The index advances on every pass, active or not, so the loop reaches the array
                 ' length.

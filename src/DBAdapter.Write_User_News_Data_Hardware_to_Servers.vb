@@ -10,7 +10,7 @@ Partial Public Class Write_Database
         ' The header and every record line of this file pass 3 as Encrypt's second argument. Each
         ' file keeps one value throughout: 3 here, 2 for people, dialogs and file presets, and 1
         ' for MCFiles.
-        DataStream_OUT.WriteLine(RFE.Encrypt(strUser_News_Field_Headers, 3))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strUser_News_Field_Headers, intUser_News_Recursions))
         Do
             If User_News(idxUser_News).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -18,25 +18,25 @@ Partial Public Class Write_Database
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(User_News(idxUser_News).strTopic, 1) & "]|["
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(User_News(idxUser_News).strDate, 1) & "]|["
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(User_News(idxUser_News).strNewspaper, 1) & "]|["
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intUser_News_Recursions))
                 If User_News(idxUser_News).strContent = "" Then
                     ' A record with no content still gets one "* " line, so every news record is
                     ' one field line followed by one or more lines starting with "*".
-                    DataStream_OUT.WriteLine(RFE.Encrypt("* ", 3))
+                    DataStream_OUT.WriteLine(RFE.Encrypt("* ", intUser_News_Recursions))
                 ElseIf Len(User_News(idxUser_News).strContent) < 1000 Then
-                    DataStream_OUT.WriteLine(RFE.Encrypt("*" & User_News(idxUser_News).strContent, 3))
+                    DataStream_OUT.WriteLine(RFE.Encrypt("*" & User_News(idxUser_News).strContent, intUser_News_Recursions))
                 Else
                     Dim strSRC As String
                     strSRC = User_News(idxUser_News).strContent
                     Do
-                        DataStream_OUT.WriteLine(RFE.Encrypt("*" & Mid(strSRC, 1, 999), 3))
+                        DataStream_OUT.WriteLine(RFE.Encrypt("*" & Mid(strSRC, 1, 999), intUser_News_Recursions))
                         ' Mid from position 1000 drops the 999 characters just written. For
                         ' example, 2500 characters go out as lines of 999, 999 and 502, and
                         ' exactly 1000 go out as 999 and 1. The loop repeats only while 1000 or
                         ' more remain, so the closing line always holds at least one character.
                         strSRC = Mid(strSRC, 1000, Len(strSRC))
                     Loop While Len(strSRC) >= 1000
-                    DataStream_OUT.WriteLine(RFE.Encrypt("*" & Mid(strSRC, 1, 999), 3))
+                    DataStream_OUT.WriteLine(RFE.Encrypt("*" & Mid(strSRC, 1, 999), intUser_News_Recursions))
                 End If
             End If
             idxUser_News = idxUser_News + 1
@@ -50,7 +50,7 @@ Partial Public Class Write_Database
         idxData_Hardware = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_Hardware_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Hardware_Field_Headers, 3))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Hardware_Field_Headers, intData_Hardware_Recursions))
         Do
             If Data_Hardware(idxData_Hardware).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -67,7 +67,7 @@ Partial Public Class Write_Database
                 strRAW_LINE = strRAW_LINE & Inflate.Inflate(Data_Hardware(idxData_Hardware).intRequired_Intelligence, 5, False, " "c)
                 strRAW_LINE = strRAW_LINE & Inflate.Inflate(Data_Hardware(idxData_Hardware).intRequired_Space, 5, False, " "c)
                 strRAW_LINE = strRAW_LINE & Inflate.Inflate(Data_Hardware(idxData_Hardware).intPrice, 5, False, " "c)
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_Hardware_Recursions))
             End If
             idxData_Hardware = idxData_Hardware + 1
         Loop Until idxData_Hardware = Data_Hardware.GetLength(0)
@@ -81,7 +81,7 @@ Partial Public Class Write_Database
         Dim strRAW_LINE As String
         ' The header and the records both use 2, and any reader of this file must use the same
         ' value.
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_People_Field_Headers, 2))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_People_Field_Headers, intData_People_Recursions))
         Do
             If Data_People(idxData_People).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -94,7 +94,7 @@ Partial Public Class Write_Database
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(Remove_Parser(Data_People(idxData_People).strPhone_Number), 1) & "§"
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(Remove_Parser(Data_People(idxData_People).strStreet_Address), 1) & "§"
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(Remove_Parser(Data_People(idxData_People).strEMail_Address), 1) & "§"
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_People_Recursions))
             End If
             idxData_People = idxData_People + 1
         Loop Until idxData_People = Data_People.GetLength(0)
@@ -106,7 +106,7 @@ Partial Public Class Write_Database
         idxData_Computers = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_Computers_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(Rfe.Encrypt(strData_Computers_Field_Headers, 3))
+        DataStream_OUT.WriteLine(Rfe.Encrypt(strData_Computers_Field_Headers, intData_Computers_Recursions))
         Do
             If Data_Computers(idxData_Computers).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -126,7 +126,7 @@ Partial Public Class Write_Database
                 strRAW_LINE = strRAW_LINE & Padright.Pad(Data_Computers(idxData_Computers).intRating, 1) & "|"
                 strRAW_LINE = strRAW_LINE & Padright.Pad(Data_Computers(idxData_Computers).intSize, 1) & "|"
 
-                DataStream_OUT.WriteLine(Rfe.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(Rfe.Encrypt(strRAW_LINE, intData_Computers_Recursions))
             End If
             idxData_Computers = idxData_Computers + 1
         Loop Until idxData_Computers = Data_Computers.GetLength(0)
@@ -138,7 +138,7 @@ Partial Public Class Write_Database
         idxData_Buildings = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_Buildings_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Buildings_Field_Headers, 3))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Buildings_Field_Headers, intData_Buildings_Recursions))
         Do
             If Data_Buildings(idxData_Buildings).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -152,7 +152,7 @@ Partial Public Class Write_Database
                 strRAW_LINE = strRAW_LINE & Inflate.Inflate(Data_Buildings(idxData_Buildings).strSecurity, 15, False, " "c)
                 strRAW_LINE = strRAW_LINE & Inflate.Inflate(Data_Buildings(idxData_Buildings).intEmployees, 5, False, " "c)
                 strRAW_LINE = strRAW_LINE & Inflate.Inflate(Data_Buildings(idxData_Buildings).intVisitors, 5, False, " "c)
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_Buildings_Recursions))
             End If
             idxData_Buildings = idxData_Buildings + 1
         Loop Until idxData_Buildings = Data_Buildings.GetLength(0)
@@ -164,7 +164,7 @@ Partial Public Class Write_Database
         idxData_Virus = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_Virus_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Virus_Field_Headers, 3))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Virus_Field_Headers, intData_Virus_Recursions))
         Do
             If Data_Virus(idxData_Virus).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -177,7 +177,7 @@ Partial Public Class Write_Database
                 ' The description has no width and no separator, so it must stay the last field;
                 ' it runs to the end of the line.
                 strRAW_LINE = strRAW_LINE & Data_Virus(idxData_Virus).strDescription
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_Virus_Recursions))
             End If
             idxData_Virus = idxData_Virus + 1
         Loop Until idxData_Virus = Data_Virus.GetLength(0)
@@ -189,7 +189,7 @@ Partial Public Class Write_Database
         idxData_Help = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_Help_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Help_Field_Headers, 3))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Help_Field_Headers, intData_Help_Recursions))
         Do
             If Data_Help(idxData_Help).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -202,7 +202,7 @@ Partial Public Class Write_Database
                 ' The help data has no width and no separator, so it must stay the last field; it
                 ' runs to the end of the line.
                 strRAW_LINE = strRAW_LINE & Data_Help(idxData_Help).strHelp_Data
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_Help_Recursions))
             End If
             idxData_Help = idxData_Help + 1
         Loop Until idxData_Help = Data_Help.GetLength(0)
@@ -223,7 +223,7 @@ Partial Public Class Write_Database
                 ' The blank line is written without encryption and comes before every section
                 ' header, the first included. This file has no field header line.
                 DataStream_OUT.WriteLine("")
-                DataStream_OUT.WriteLine(RFE.Encrypt("[" & strDialog_Types(intCount) & "]", 2))
+                DataStream_OUT.WriteLine(RFE.Encrypt("[" & strDialog_Types(intCount) & "]", intData_Dialogs_Recursions))
                 For idxData_Dialogs = 0 To Data_Dialogs.GetLength(0) - 1
                     If Data_Dialogs(idxData_Dialogs).blnActive_Record Then 'Don't save Flagged as Deleted Records
                         ' intType is compared with the position in Dialog_Totals, which also
@@ -237,7 +237,7 @@ Partial Public Class Write_Database
                             ' strDialog must not be Nothing here, since Trim is called on it;
                             ' leading and trailing spaces are not saved.
                             strRAW_LINE = strRAW_LINE & PadRight.Pad(Data_Dialogs(idxData_Dialogs).strDialog.Trim(), 1)
-                            DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                            DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_Dialogs_Recursions))
                         End If
                     End If
                 Next
@@ -250,7 +250,7 @@ Partial Public Class Write_Database
         idxData_File_Presets = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_File_Presets_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_File_Presets_Field_Headers, 2))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_File_Presets_Field_Headers, intData_File_Presets_Recursions))
         Do
             If Data_File_Presets(idxData_File_Presets).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -268,24 +268,24 @@ Partial Public Class Write_Database
                     ' Empty data still writes a space and its separator, so every record line
                     ' carries the same number of § separators.
                     strRAW_LINE = strRAW_LINE & " §"
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_File_Presets_Recursions))
                 ElseIf Len(Data_File_Presets(idxData_File_Presets).strFile_Data) <= 840 Then
                     strRAW_LINE = strRAW_LINE & PadRight.Pad(Compress_WS(Remove_Parser(Data_File_Presets(idxData_File_Presets).strFile_Data)), 1) & "§"
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_File_Presets_Recursions))
                 Else
                     ' The marker takes the place of the data field, so the record line keeps the
                     ' same number of § separators as the short forms.
                     strRAW_LINE = strRAW_LINE & "[Long File Data]§"
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_File_Presets_Recursions))
                     Dim strSRC As String
                     strSRC = Compress_WS(Data_File_Presets(idxData_File_Presets).strFile_Data)
                     Do
                         strRAW_LINE = "*" & Mid(strSRC, 1, 999)
-                        DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                        DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_File_Presets_Recursions))
                         strSRC = Mid(strSRC, 1000, Len(strSRC))
                     Loop While Len(strSRC) >= 1000
                     strRAW_LINE = "*" & Mid(strSRC, 1, 999)
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 2))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_File_Presets_Recursions))
                 End If
             End If
             idxData_File_Presets = idxData_File_Presets + 1
@@ -299,7 +299,7 @@ Partial Public Class Write_Database
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_MCFiles_FileName)
         Dim strRAW_LINE As String
         ' The header and the records both use 1, unlike the other files here.
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_MCFiles_Field_Headers, 1))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_MCFiles_Field_Headers, intData_MCFiles_Recursions))
         Do
             If Data_MCFiles(idxData_MCFiles).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -315,22 +315,22 @@ Partial Public Class Write_Database
                 strRAW_LINE = strRAW_LINE & PadRight.Pad(Cbln_to_int(Data_MCFiles(idxData_MCFiles).blnFile_System), 1) & "§"
                 If Data_MCFiles(idxData_MCFiles).strFile_Data = "" Then
                     strRAW_LINE = strRAW_LINE & " §"
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 1))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_MCFiles_Recursions))
                 ElseIf Len(Data_MCFiles(idxData_MCFiles).strFile_Data) <= 840 Then
                     strRAW_LINE = strRAW_LINE & Compress_WS(Remove_Parser(Data_MCFiles(idxData_MCFiles).strFile_Data)) & "§"
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 1))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_MCFiles_Recursions))
                 Else
                     strRAW_LINE = strRAW_LINE & "[Long File Data]§"
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 1))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_MCFiles_Recursions))
                     Dim strSRC As String
                     strSRC = Compress_WS(Remove_Parser(Data_MCFiles(idxData_MCFiles).strFile_Data))
                     Do
                         strRAW_LINE = "*" & Mid(strSRC, 1, 999)
-                        DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 1))
+                        DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_MCFiles_Recursions))
                         strSRC = Mid(strSRC, 1000, Len(strSRC))
                     Loop While Len(strSRC) >= 1000
                     strRAW_LINE = "*" & Mid(strSRC, 1, 999)
-                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 1))
+                    DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_MCFiles_Recursions))
                 End If
             End If
             idxData_MCFiles = idxData_MCFiles + 1
@@ -343,7 +343,7 @@ Partial Public Class Write_Database
         idxData_Servers = 0 'Purge the Index
         Dim DataStream_OUT As New System.IO.StreamWriter(strDatabase_DIR & strData_Servers_FileName)
         Dim strRAW_LINE As String
-        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Servers_Field_Headers, 3))
+        DataStream_OUT.WriteLine(RFE.Encrypt(strData_Servers_Field_Headers, intData_Servers_Recursions))
         Do
             If Data_Servers(idxData_Servers).blnActive_Record Then 'Don't save Flagged as Deleted Records
                 strRAW_LINE = ""
@@ -374,7 +374,7 @@ Partial Public Class Write_Database
                 ' The single space marks the end of the program flags; the ports list runs to the
                 ' end of the line.
                 strRAW_LINE = strRAW_LINE & " " & PadRight.Pad(Data_Servers(idxData_Servers).strRunning_Ports, 1)
-                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, 3))
+                DataStream_OUT.WriteLine(RFE.Encrypt(strRAW_LINE, intData_Servers_Recursions))
             End If
             idxData_Servers = idxData_Servers + 1
         Loop Until idxData_Servers = Data_Servers.GetLength(0)

@@ -20,7 +20,7 @@ Partial Public Module DBAdapter
             ' earlier record rather than appending.
             Dim objWriter As New System.IO.StreamWriter(GDM.strDatabase_DIR & strUser_Servers_FileName)
             'Variable Headers
-            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Servers_Field_Headers, 1))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Servers_Field_Headers, intUser_Servers_Recursions))
             ' Do ... Loop Until runs the body before the test, so User_Servers must hold at least
             ' one element. With an empty array, index 0 is read and throws.
             Do
@@ -52,7 +52,7 @@ Partial Public Module DBAdapter
                     line = line & GDM.PadRight.Pad(GDM.User_Servers(GDM.idxUser_Servers).strDescription, 1) & "|"
                     line = line & GDM.PadRight.Pad(GDM.User_Servers(GDM.idxUser_Servers).strRunning_Ports, 1) & "|"
                     line = line & GDM.PadRight.Pad(GDM.User_Servers(GDM.idxUser_Servers).intTimes_Hacked, 1) & "|"
-                    objWriter.WriteLine(GDM.RFE.Encrypt(line, 1))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Servers_Recursions))
                 End If
                 GDM.idxUser_Servers = GDM.idxUser_Servers + 1
             Loop Until GDM.idxUser_Servers = GDM.User_Servers.GetLength(0)
@@ -73,7 +73,7 @@ Partial Public Module DBAdapter
             GDM.idxUser_Missions = 0
             Dim objWriter As New System.IO.StreamWriter(GDM.strDatabase_DIR & strUser_Missions_FileName)
             'Variable Headers
-            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Missions_Field_Headers, 3))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Missions_Field_Headers, intUser_Missions_Recursions))
             Do
                 If GDM.User_Missions(GDM.idxUser_Missions).blnActive_Record Then
                     ' The line variable is reused below to build each MC file line after this
@@ -104,35 +104,35 @@ Partial Public Module DBAdapter
                     line = line & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).strRetaliation_Mission, 60)
                     ' Every line of this file uses the same second argument, 3, as its header; the
                     ' server file uses 1 throughout.
-                    objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     ' Texts of two characters or fewer are written as "[NULL]", so a text such as
                     ' "OK" is not kept. Nothing is written as "[NULL]" too, because Len returns 0
                     ' for it. All five text lines are always written, in this order: briefing,
                     ' broadcast success, broadcast failure, e-mail success, e-mail failure.
                     If Len(GDM.User_Missions(GDM.idxUser_Missions).strBriefing) > 2 Then
-                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strBriefing, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strBriefing, intUser_Missions_Recursions))
                     Else
-                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", intUser_Missions_Recursions))
                     End If
                     If Len(GDM.User_Missions(GDM.idxUser_Missions).strBroadcast_Successfull) > 2 Then
-                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strBroadcast_Successfull, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strBroadcast_Successfull, intUser_Missions_Recursions))
                     Else
-                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", intUser_Missions_Recursions))
                     End If
                     If Len(GDM.User_Missions(GDM.idxUser_Missions).strBroadcast_Failure) > 2 Then
-                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strBroadcast_Failure, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strBroadcast_Failure, intUser_Missions_Recursions))
                     Else
-                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", intUser_Missions_Recursions))
                     End If
                     If Len(GDM.User_Missions(GDM.idxUser_Missions).strEMail_Successfull) > 2 Then
-                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strEMail_Successfull, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strEMail_Successfull, intUser_Missions_Recursions))
                     Else
-                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", intUser_Missions_Recursions))
                     End If
                     If Len(GDM.User_Missions(GDM.idxUser_Missions).strEMail_Failure) > 2 Then
-                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strEMail_Failure, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(GDM.User_Missions(GDM.idxUser_Missions).strEMail_Failure, intUser_Missions_Recursions))
                     Else
-                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt("[NULL]", intUser_Missions_Recursions))
                     End If
 
                     'MC files data
@@ -143,83 +143,83 @@ Partial Public Module DBAdapter
                         ' to width 5, and "):|:(" separates it from the insertion and removal
                         ' values.
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag1, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion1, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal1, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag2 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag2, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion2, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal2, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag3 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag3, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion3, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal3, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag4 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag4, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion4, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal4, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag5 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag5, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion5, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal5, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag6 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag6, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion6, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal6, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag7 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag7, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion7, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal7, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag8 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag8, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion8, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal8, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag9 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag9, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion9, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal9, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag10 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag10, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion10, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal10, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag11 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag11, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion11, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal11, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag12 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag12, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion12, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal12, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag13 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag13, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion13, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal13, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag14 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag14, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion14, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal14, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag15 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag15, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion15, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal15, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag16 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag16, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion16, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal16, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag17 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag17, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion17, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal17, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag18 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag18, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion18, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal18, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag19 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag19, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion19, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal19, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                     If GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag20 <> "" Then
                         line = "*" & GDM.Inflate.Inflate(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Tag20, 5) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Insertion20, 1) & "):|:(" & GDM.PadRight.Pad(GDM.User_Missions(GDM.idxUser_Missions).MCFiles.Removal20, 1)
-                        objWriter.WriteLine(GDM.RFE.Encrypt(line, 3))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(line, intUser_Missions_Recursions))
                     End If
                 End If
                 ' The index advances past inactive records too. The test after Loop Until stops

@@ -12,10 +12,10 @@ Partial Public Module DBAdapter
         ''' </summary>
         Public Sub db_User_Virus()
             Dim strData As String
-            Dim COUT As New StreamWriter(GDM.strDatabase_DIR & strUser_Virus_FileName)
+            Dim objWriter As New StreamWriter(GDM.strDatabase_DIR & strUser_Virus_FileName)
 
             'Write the field headers at the top
-            COUT.WriteLine(GDM.RFE.Encrypt(strUser_Virus_Field_Headers, 3))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Virus_Field_Headers, intUser_Virus_Recursions))
 
             'LOOP ALL ARRAY IDX's
             GDM.idxUser_Virus = 0
@@ -65,7 +65,7 @@ Partial Public Module DBAdapter
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Virus(GDM.idxUser_Virus).intUpgradeCost), 5, False, " "c)
                     ' The header line and each record line in this file are encrypted with the
                     ' same second argument, 3.
-                    COUT.WriteLine(GDM.RFE.Encrypt(strData, 3))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_Virus_Recursions))
                 End If
                 ' The loop ends when the index equals the array length, so it must only ever step
                 ' by one from zero.
@@ -74,7 +74,7 @@ Partial Public Module DBAdapter
             ' The index is a shared GDM field. Anything reading it while the save runs sees it
             ' moving, and it is left at 0 afterwards.
             GDM.idxUser_Virus = 0
-            COUT.Close()
+            objWriter.Close()
         End Sub
 
         ''' <summary>
@@ -83,10 +83,10 @@ Partial Public Module DBAdapter
         ''' </summary>
         Public Sub db_User_Hardware()
             Dim strData As String
-            Dim COUT As New StreamWriter(GDM.strDatabase_DIR & strUser_Hardware_FileName)
+            Dim objWriter As New StreamWriter(GDM.strDatabase_DIR & strUser_Hardware_FileName)
 
             'Write the field headers at the top
-            COUT.WriteLine(GDM.RFE.Encrypt(strUser_Hardware_Field_Headers, 3))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Hardware_Field_Headers, intUser_Hardware_Recursions))
 
             'LOOP ALL ARRAY IDX's
             GDM.idxUser_Hardware = 0
@@ -102,12 +102,12 @@ Partial Public Module DBAdapter
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Hardware(GDM.idxUser_Hardware).intROF), 5, False, " "c)
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Hardware(GDM.idxUser_Hardware).intConcealability), 5, False, " "c)
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Hardware(GDM.idxUser_Hardware).intRequired_Space), 5, False, " "c)
-                    COUT.WriteLine(GDM.RFE.Encrypt(strData, 3))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_Hardware_Recursions))
                 End If
                 GDM.idxUser_Hardware = GDM.idxUser_Hardware + 1 'FOR increments
             Loop Until GDM.idxUser_Hardware = GDM.User_Hardware.GetLength(0)
             GDM.idxUser_Hardware = 0
-            COUT.Close()
+            objWriter.Close()
         End Sub
 
         ''' <summary>
@@ -117,10 +117,10 @@ Partial Public Module DBAdapter
         ''' </summary>
         Public Sub db_User_Companies()
             Dim strData As String
-            Dim COUT As New StreamWriter(GDM.strDatabase_DIR & strUser_Companies_FileName)
+            Dim objWriter As New StreamWriter(GDM.strDatabase_DIR & strUser_Companies_FileName)
 
             'Write the field headers at the top
-            COUT.WriteLine(GDM.RFE.Encrypt(strUser_Companies_Field_Headers, 3))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_Companies_Field_Headers, intUser_Companies_Recursions))
             'LOOP ALL ARRAY IDX's
             GDM.idxUser_Companies = 0
             Do
@@ -180,12 +180,12 @@ Partial Public Module DBAdapter
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Companies(GDM.idxUser_Companies).Aff38), 3, False, " "c)
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Companies(GDM.idxUser_Companies).Aff39), 3, False, " "c)
                     strData = strData & GDM.Inflate.Inflate(CStr(GDM.User_Companies(GDM.idxUser_Companies).Aff40), 3, False, " "c)
-                    COUT.WriteLine(GDM.RFE.Encrypt(strData, 3))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_Companies_Recursions))
                 End If
                 GDM.idxUser_Companies = GDM.idxUser_Companies + 1 'done with increments
             Loop Until GDM.idxUser_Companies = GDM.User_Companies.GetLength(0)
             GDM.idxUser_Companies = 0
-            COUT.Close()
+            objWriter.Close()
         End Sub
 
         ''' <summary>
@@ -194,10 +194,10 @@ Partial Public Module DBAdapter
         ''' </summary>
         Public Sub db_User_QUE()
             Dim strData As String
-            Dim COUT As New StreamWriter(GDM.strDatabase_DIR & strUser_QUE_FileName)
+            Dim objWriter As New StreamWriter(GDM.strDatabase_DIR & strUser_QUE_FileName)
 
             'Write the field headers at the top
-            COUT.WriteLine(GDM.RFE.Encrypt(strUser_QUE_Field_Headers, 2))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_QUE_Field_Headers, intUser_QUE_Recursions))
             'LOOP ALL ARRAY IDX's
             GDM.idxUser_QUE = 0
             Do
@@ -210,12 +210,12 @@ Partial Public Module DBAdapter
                     strData = strData & GDM.PadRight.Pad(GDM.User_QUE(GDM.idxUser_QUE).strTime_Date, 1) & "]|["
                     strData = strData & GDM.PadRight.Pad(GDM.User_QUE(GDM.idxUser_QUE).strOpt_Value1, 1) & "]|["
                     strData = strData & GDM.PadRight.Pad(GDM.User_QUE(GDM.idxUser_QUE).strOpt_Value2, 1)
-                    COUT.WriteLine(GDM.RFE.Encrypt(strData, 2))
+                    objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_QUE_Recursions))
                 End If
                 GDM.idxUser_QUE = GDM.idxUser_QUE + 1 'FOR increments
             Loop Until GDM.idxUser_QUE = GDM.User_QUE.GetLength(0)
             GDM.idxUser_QUE = 0
-            COUT.Close()
+            objWriter.Close()
         End Sub
 
         ''' <summary>
@@ -226,10 +226,10 @@ Partial Public Module DBAdapter
         Public Sub db_User_File_Archive()
             Dim strData, strTmp As String
             Dim strCurrentIP As String
-            Dim COUT As New StreamWriter(GDM.strDatabase_DIR & strUser_File_Archive_FileName)
+            Dim objWriter As New StreamWriter(GDM.strDatabase_DIR & strUser_File_Archive_FileName)
 
             'Write the field headers at the top
-            COUT.WriteLine(GDM.RFE.Encrypt(strUser_File_Archive_Field_Headers, 1))
+            objWriter.WriteLine(GDM.RFE.Encrypt(strUser_File_Archive_Field_Headers, intUser_File_Archive_Recursions))
 
             'LOOP ALL ARRAY IDX's
             GDM.idxUser_File_Archive = 0
@@ -243,7 +243,7 @@ Partial Public Module DBAdapter
                     ' lines, so grouping follows array order.
                     If strCurrentIP <> GDM.User_File_Archive(GDM.idxUser_File_Archive).strIP_Address Then
                         strCurrentIP = GDM.User_File_Archive(GDM.idxUser_File_Archive).strIP_Address
-                        COUT.WriteLine(GDM.RFE.Encrypt("//=" & strCurrentIP, 1))
+                        objWriter.WriteLine(GDM.RFE.Encrypt("//=" & strCurrentIP, intUser_File_Archive_Recursions))
                     End If
                     strData = ""
                     strData = strData & GDM.PadRight.Pad(Remove_Parser(GDM.User_File_Archive(GDM.idxUser_File_Archive).strFile_Name), 1) & "§"
@@ -258,33 +258,33 @@ Partial Public Module DBAdapter
                         ' Empty data is written as a single space so the record still has its
                         ' final "§" field.
                         strData = strData & " §"
-                        COUT.WriteLine(GDM.RFE.Encrypt(strData, 1))
+                        objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_File_Archive_Recursions))
                     Else
                         ' The 840 limit is checked against the raw length, before Compress_WS and
                         ' Remove_Parser. Data just over 840 characters takes the long path even if
                         ' processing would shorten it.
                         If Len(GDM.User_File_Archive(GDM.idxUser_File_Archive).strFile_Data) <= 840 Then
                             strData = strData & GDM.PadRight.Pad(Compress_WS(Remove_Parser(GDM.User_File_Archive(GDM.idxUser_File_Archive).strFile_Data)), 1) & "§"
-                            COUT.WriteLine(GDM.RFE.Encrypt(strData, 1))
+                            objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_File_Archive_Recursions))
                         Else
                             ' The record line carries only this marker. The text follows on its
                             ' own lines, each starting with "*".
                             strData = strData & "[Long File Data]§"
-                            COUT.WriteLine(GDM.RFE.Encrypt(strData, 1))
+                            objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_File_Archive_Recursions))
                             strTmp = Compress_WS(Remove_Parser(GDM.User_File_Archive(GDM.idxUser_File_Archive).strFile_Data))
                             ' Each pass writes up to 999 characters, then keeps everything from
                             ' the 1000th character on. For example, 2500 processed characters give
                             ' lines of 999, 999 and 502.
                             Do
                                 strData = "*" & Mid(strTmp, 1, 999)
-                                COUT.WriteLine(GDM.RFE.Encrypt(strData, 1))
+                                objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_File_Archive_Recursions))
                                 strTmp = Mid(strTmp, 1000, Len(strTmp))
                             Loop Until Len(strTmp) < 1000
                             ' The remainder is always under 1000 characters at this point. If the
                             ' processed text was 999 characters or fewer, Mid returns "" once the
                             ' start is past the end, so this writes a lone "*" line.
                             strData = "*" & Mid(strTmp, 1, 999)
-                            COUT.WriteLine(GDM.RFE.Encrypt(strData, 1))
+                            objWriter.WriteLine(GDM.RFE.Encrypt(strData, intUser_File_Archive_Recursions))
                         End If
                     End If
                 End If
@@ -292,7 +292,7 @@ Partial Public Module DBAdapter
             Loop Until GDM.idxUser_File_Archive = GDM.User_File_Archive.GetLength(0)
             ' Reset to 0, as in the other writers.
             GDM.idxUser_File_Archive = 0
-            COUT.Close()
+            objWriter.Close()
         End Sub
 
     End Class

@@ -123,9 +123,9 @@ Partial Public Module DBAdapter
     ''' Also True when the folder already exists. Any exception gives False.
     ''' </summary>
     Public Function CreateFolder(ByVal strPath As String) As Boolean
-        Dim ioObj As New IO.DirectoryInfo(strPath)
+        Dim objFolder As New IO.DirectoryInfo(strPath)
         Try
-            ioObj.Create()
+            objFolder.Create()
             Return True
         Catch
             Return False
@@ -135,9 +135,9 @@ Partial Public Module DBAdapter
     ''' Deletes recursively. A missing or locked folder gives False.
     ''' </summary>
     Public Function DeleteFolder(ByVal strPath As String) As Boolean
-        Dim ioObj As New IO.DirectoryInfo(strPath)
+        Dim objFolder As New IO.DirectoryInfo(strPath)
         Try
-            ioObj.Delete(True)
+            objFolder.Delete(True)
             Return True
         Catch
             Return False
@@ -328,7 +328,7 @@ Partial Public Class Read_Database
     ''' field header, and each later non-empty line is one record.
     ''' </summary>
     Public Function db_User_Data() As Boolean
-        Dim dump1 As Short
+        Dim idxRecord As Short
         idxCurrent = 0
         intUser_Data_Records = 0
         intUser_Data_Actual_Records = 0
@@ -349,7 +349,7 @@ Partial Public Class Read_Database
 
                 intPos_Main = 1
 
-                ' Blank lines are skipped and use no slot, so dump1 only advances on a stored
+                ' Blank lines are skipped and use no slot, so idxRecord only advances on a stored
                 ' record.
                 If strFull_Record <> "" Then
 
@@ -361,49 +361,49 @@ Partial Public Class Read_Database
                         ' 11-20, then eight 10-wide fields up to 80. Location is 81-95, then
                         ' twelve 10-wide fields from 96. The two company names start at 216 and
                         ' 246, and the IONIX password at 276.
-                        User_Data(dump1).strName = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).strPassword = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intCharacter = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intStrength = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intDex = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intIntel = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intDuffleBagSpace = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intPhreakboxPorts = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).strLocation = Mid(strFull_Record, intPos_Main, 15).Trim : intPos_Main += 15
-                        User_Data(dump1).intCash = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intLoan = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intBalance = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intAccount = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intTimeMonth = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intTimeDay = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intTimeYear = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intTimeHour = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intTimeMinute = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).strTimeAMPM = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).blnDemo_Mode_Over = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_Data(dump1).intInprisonments = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).strName = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).strPassword = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intCharacter = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intStrength = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intDex = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intIntel = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intDuffleBagSpace = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intPhreakboxPorts = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).strLocation = Mid(strFull_Record, intPos_Main, 15).Trim : intPos_Main += 15
+                        User_Data(idxRecord).intCash = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intLoan = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intBalance = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intAccount = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intTimeMonth = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intTimeDay = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intTimeYear = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intTimeHour = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intTimeMinute = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).strTimeAMPM = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).blnDemo_Mode_Over = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_Data(idxRecord).intInprisonments = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
 
-                        User_Data(dump1).strSOURCE_Company = Mid(strFull_Record, intPos_Main, 30).Trim : intPos_Main += 30
-                        User_Data(dump1).strRIVAL_Company = Mid(strFull_Record, intPos_Main, 30).Trim : intPos_Main += 30
+                        User_Data(idxRecord).strSOURCE_Company = Mid(strFull_Record, intPos_Main, 30).Trim : intPos_Main += 30
+                        User_Data(idxRecord).strRIVAL_Company = Mid(strFull_Record, intPos_Main, 30).Trim : intPos_Main += 30
                         ' The patch flag must match how the file was written. 18 wide puts the
                         ' Armstrong flag at 294, 15 wide puts it at 291, and every later column
                         ' shifts with it.
                         If Patch_115 = True Then
-                            User_Data(dump1).strIONIX_Password = Mid(strFull_Record, intPos_Main, 18).Trim : intPos_Main += 18
+                            User_Data(idxRecord).strIONIX_Password = Mid(strFull_Record, intPos_Main, 18).Trim : intPos_Main += 18
                         Else
-                            User_Data(dump1).strIONIX_Password = Mid(strFull_Record, intPos_Main, 15).Trim : intPos_Main += 15
+                            User_Data(idxRecord).strIONIX_Password = Mid(strFull_Record, intPos_Main, 15).Trim : intPos_Main += 15
                         End If
                         ' Only "1" gives True. The one-character text is converted to Short on the
                         ' way in, so a blank or non-digit character throws and ends the load with
                         ' False.
-                        User_Data(dump1).blnArmstrong_Active = cint_to_bln(Mid(strFull_Record, intPos_Main, 1)) : intPos_Main += 1
+                        User_Data(idxRecord).blnArmstrong_Active = cint_to_bln(Mid(strFull_Record, intPos_Main, 1)) : intPos_Main += 1
                         If Patch_114 = True Then
                             ' Not trimmed, so the padding of the 300-wide column stays in the
                             ' path.
-                            User_Data(dump1).strSkin_Path = Mid(strFull_Record, intPos_Main, 300)
+                            User_Data(idxRecord).strSkin_Path = Mid(strFull_Record, intPos_Main, 300)
                         End If
-                        User_Data(dump1).blnActive_Record = True
-                        dump1 += 1
+                        User_Data(idxRecord).blnActive_Record = True
+                        idxRecord += 1
                         intUser_Data_Records += 1
                         intUser_Data_Actual_Records += 1
                         ' Ends as the record count, which is also the next free index.
@@ -425,7 +425,7 @@ Partial Public Class Read_Database
     ''' model is 41-60, benchmark 61, bandwidth 71, IP 81-95 and firewall 96-105.
     ''' </summary>
     Public Function db_User_PC() As Boolean
-        Dim dump1 As Short
+        Dim idxRecord As Short
         idxCurrent = 0
         intUser_PC_Records = 0
         intUser_PC_Actual_Records = 0
@@ -447,18 +447,18 @@ Partial Public Class Read_Database
                 If strFull_Record <> "" Then
                     Try
 
-                        User_PC(dump1).strOwner = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_PC(dump1).intSoftwareAge = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_PC(dump1).intPCQ_Version = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_PC(dump1).intPCQ_Space = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_PC(dump1).strNotebook_Model = Mid(strFull_Record, intPos_Main, 20).Trim : intPos_Main += 20
-                        User_PC(dump1).intBenchmark = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_PC(dump1).intBandwidth = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
-                        User_PC(dump1).strIP = Mid(strFull_Record, intPos_Main, 15).Trim : intPos_Main += 15
-                        User_PC(dump1).blnFirewall = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).strOwner = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).intSoftwareAge = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).intPCQ_Version = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).intPCQ_Space = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).strNotebook_Model = Mid(strFull_Record, intPos_Main, 20).Trim : intPos_Main += 20
+                        User_PC(idxRecord).intBenchmark = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).intBandwidth = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
+                        User_PC(idxRecord).strIP = Mid(strFull_Record, intPos_Main, 15).Trim : intPos_Main += 15
+                        User_PC(idxRecord).blnFirewall = Mid(strFull_Record, intPos_Main, 10).Trim : intPos_Main += 10
 
-                        User_PC(dump1).blnActive_Record = True
-                        dump1 += 1
+                        User_PC(idxRecord).blnActive_Record = True
+                        idxRecord += 1
                         intUser_PC_Records += 1
                         intUser_PC_Actual_Records += 1
                         idxCurrent = intUser_PC_Records
