@@ -867,48 +867,48 @@ Module GDM
                                          Optional ByVal blnString_IS_Email As Boolean = False, Optional ByVal blnIgnore_Spaces As Boolean = False) As String
 
         ' i is a Short, so input longer than 32,766 characters overflows the counter.
-        Dim i As Short = 1, blnComparitor As Boolean, strText_Version As String = strIncoming
+        Dim i As Short = 1, blnRemove_Character As Boolean, strText_Version As String = strIncoming
         ' Len is re-read on every pass because removals shorten strIncoming.
         Do Until i = Len(strIncoming) + 1
 
-            blnComparitor = False
+            blnRemove_Character = False
 
             Select Case Mid(strIncoming, i, 1)
                 Case " " : If blnIgnore_Spaces = False Then strText_Version = Mid(strIncoming, 1, i - 1) & "_" & Mid(strIncoming, i + 1, Len(strIncoming) - i) : strIncoming = strText_Version
-                Case "/" : blnComparitor = True
+                Case "/" : blnRemove_Character = True
                 ' Directory mode keeps "\" and ":" so that paths like "c:\folder" survive. Email
                 ' mode keeps "@".
-                Case "\" : If blnString_IS_Directory = False Then blnComparitor = True
-                Case "!" : blnComparitor = True
-                Case "@" : If blnString_IS_Email = False Then blnComparitor = True
-                Case "#" : blnComparitor = True
-                Case "$" : blnComparitor = True
-                Case "%" : blnComparitor = True
-                Case "^" : blnComparitor = True
-                Case "&" : blnComparitor = True
-                Case "*" : blnComparitor = True
-                Case "=" : blnComparitor = True
-                Case "+" : blnComparitor = True
-                Case "?" : blnComparitor = True
-                Case "'" : blnComparitor = True
-                Case "~" : blnComparitor = True
-                Case "`" : blnComparitor = True
-                Case ":" : If blnString_IS_Directory = False Then blnComparitor = True
-                Case ";" : blnComparitor = True
-                Case "|" : blnComparitor = True
-                Case "<" : blnComparitor = True
-                Case ">" : blnComparitor = True
-                Case "," : blnComparitor = True
-                Case "[" : blnComparitor = True
-                Case "]" : blnComparitor = True
-                Case "{" : blnComparitor = True
-                Case "}" : blnComparitor = True
-                Case """" : blnComparitor = True
+                Case "\" : If blnString_IS_Directory = False Then blnRemove_Character = True
+                Case "!" : blnRemove_Character = True
+                Case "@" : If blnString_IS_Email = False Then blnRemove_Character = True
+                Case "#" : blnRemove_Character = True
+                Case "$" : blnRemove_Character = True
+                Case "%" : blnRemove_Character = True
+                Case "^" : blnRemove_Character = True
+                Case "&" : blnRemove_Character = True
+                Case "*" : blnRemove_Character = True
+                Case "=" : blnRemove_Character = True
+                Case "+" : blnRemove_Character = True
+                Case "?" : blnRemove_Character = True
+                Case "'" : blnRemove_Character = True
+                Case "~" : blnRemove_Character = True
+                Case "`" : blnRemove_Character = True
+                Case ":" : If blnString_IS_Directory = False Then blnRemove_Character = True
+                Case ";" : blnRemove_Character = True
+                Case "|" : blnRemove_Character = True
+                Case "<" : blnRemove_Character = True
+                Case ">" : blnRemove_Character = True
+                Case "," : blnRemove_Character = True
+                Case "[" : blnRemove_Character = True
+                Case "]" : blnRemove_Character = True
+                Case "{" : blnRemove_Character = True
+                Case "}" : blnRemove_Character = True
+                Case """" : blnRemove_Character = True
                 ' Catches any remaining character that compares at or after "~" as a string.
-                Case Is >= "~" : blnComparitor = True
+                Case Is >= "~" : blnRemove_Character = True
             End Select
 
-            If blnComparitor = True Then
+            If blnRemove_Character = True Then
                 strText_Version = Mid(strIncoming, 1, i - 1) & Mid(strIncoming, i + 1, Len(strIncoming) - i)
                 strIncoming = strText_Version
                 ' Steps back one place so the character that moved into position i is checked on
@@ -927,7 +927,7 @@ Module GDM
     Public Function Parse_IP_Address(ByVal strIncoming_IP As String, Optional ByRef Return_Node1 As Integer = 0, Optional ByRef Return_Node2 As Integer = 0, _
                                      Optional ByRef Return_Node3 As Integer = 0, Optional ByRef Return_Node4 As Integer = 0) As String
 
-        Dim intOld_Position, intCount As Integer, blnParse_Nodes(2) As Boolean
+        Dim intOld_Position As Integer, blnParse_Nodes(2) As Boolean
         Dim i As Short = 1
         Try
 
@@ -1049,7 +1049,7 @@ Module GDM
     ''' </summary>
     Public Function IS_WANIP_Unique(ByVal strWANIP_Address As String) As Boolean
 
-        Dim idxHalt As Short = idxData_Servers, blnResult As Boolean = True
+        Dim idxHold_Servers As Short = idxData_Servers, blnResult As Boolean = True
 
         'Check prediministic servers
         If Nav.db_Data_Servers("first") = True Then
@@ -1063,7 +1063,7 @@ Module GDM
         End If
 
         ' Navigation moves the shared server cursor, so it is put back to where the caller had it.
-        idxData_Servers = idxHalt
+        idxData_Servers = idxHold_Servers
         Return blnResult
 
     End Function
@@ -1074,14 +1074,14 @@ Module GDM
     ''' </summary>
     Public Function IS_Email_Unique(ByVal strEmail_Address As String) As Boolean
 
-        Dim idxHalt As Short = idxData_Servers, idxHalt2 As Short = idxData_People
+        Dim idxHold_Servers As Short = idxData_Servers, idxHold_People As Short = idxData_People
 
         'Make sure email is unique
 
         If Nav.db_Data_Servers("first") = True Then
             Do
                 If Data_Servers(idxData_Servers).strServer_Email = strEmail_Address Then
-                    idxData_Servers = idxHalt
+                    idxData_Servers = idxHold_Servers
                     Return False
                 End If
             Loop Until Nav.db_Data_Servers("next") = False
@@ -1090,15 +1090,15 @@ Module GDM
         If Nav.db_Data_People("first") = True Then
             Do
                 If Data_People(idxData_People).strEMail_Address = strEmail_Address Then
-                    idxData_Servers = idxHalt
-                    idxData_People = idxHalt2
+                    idxData_Servers = idxHold_Servers
+                    idxData_People = idxHold_People
                     Return False
                 End If
             Loop Until Nav.db_Data_People("next") = False
         End If
 
-        idxData_Servers = idxHalt
-        idxData_People = idxHalt2
+        idxData_Servers = idxHold_Servers
+        idxData_People = idxHold_People
 
         Return True
 
@@ -1113,16 +1113,16 @@ Module GDM
 
         ' The five digits are concatenated as text, so leading zeroes are kept and every tag is
         ' exactly five characters. Retrieve_MCFTag and Remove_MCFTAG depend on that length.
-        Dim blnResult As Boolean, strTag, strInput(4) As String
+        Dim strTag, strDigits(4) As String
 
-        Do Until blnResult = True
+        Do
 
-            strInput(0) = RandomNumber.Generate(0, 9)
-            strInput(1) = RandomNumber.Generate(0, 9)
-            strInput(2) = RandomNumber.Generate(0, 9)
-            strInput(3) = RandomNumber.Generate(0, 9)
-            strInput(4) = RandomNumber.Generate(0, 9)
-            strTag = strInput(0) & strInput(1) & strInput(2) & strInput(3) & strInput(4)
+            strDigits(0) = RandomNumber.Generate(0, 9)
+            strDigits(1) = RandomNumber.Generate(0, 9)
+            strDigits(2) = RandomNumber.Generate(0, 9)
+            strDigits(3) = RandomNumber.Generate(0, 9)
+            strDigits(4) = RandomNumber.Generate(0, 9)
+            strTag = strDigits(0) & strDigits(1) & strDigits(2) & strDigits(3) & strDigits(4)
 
             If Search.db_Data_MCFiles_Tags(strTag, True, True) = False Then
                 Return "[TAG]" & strTag
@@ -1137,7 +1137,7 @@ Module GDM
     ''' </summary>
     Public Function Generate_WANIP_Address() As String
 
-        Dim strAddress As String, idxHalt As Short = idxData_Servers, blnResults As Boolean
+        Dim strAddress As String, idxHold_Servers As Short = idxData_Servers, blnResults As Boolean
 
         Do Until blnResults = True
 
@@ -1150,7 +1150,7 @@ Module GDM
         Loop
 
         ' The search may move the server cursor, so it is restored before returning.
-        idxData_Servers = idxHalt
+        idxData_Servers = idxHold_Servers
         Return strAddress
 
     End Function
@@ -1318,7 +1318,7 @@ Module GDM
     ''' </summary>
     Public Function Retrieve_Port_Type(ByVal intPort_Number As Short) As String
 
-        Dim blnResults As Boolean, idxHalt As Short = idxData_Ports
+        Dim idxHold_Ports As Short = idxData_Ports
 
         If Nav.db_Data_Ports("first") = True Then
             Do
@@ -1330,10 +1330,10 @@ Module GDM
                     Else : Retrieve_Port_Type = "Miscellaneous"
                     End If
                 End If
-            Loop Until blnResults = True OrElse Nav.db_Data_Ports("next") = False
+            Loop Until Nav.db_Data_Ports("next") = False
         End If
 
-        idxData_Ports = idxHalt
+        idxData_Ports = idxHold_Ports
 
     End Function
 
@@ -1357,7 +1357,7 @@ Module GDM
 
         If Nav.db_Data_File_Presets("first") = True Then
             Do
-                If Data_File_Presets(idxData_File_Presets).strProgram_Relations.ToLower = strRelation.ToLower Then
+                If Data_File_Presets(idxData_File_Presets).strProgram_Relations.ToLower = strRelation Then
 
                     With Data_File_Presets(idxData_File_Presets)
 

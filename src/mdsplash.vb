@@ -47,8 +47,6 @@ Public Class mdsplash
     ''' </summary>
     Dim Servers_Ip(500) As String
 
-    Dim strExternal_Data_Filepath As String
-
     ''' <summary>
     ''' Names of records in the import file that belong to companies already present. The later
     ''' import sections skip anything listed here.
@@ -553,7 +551,7 @@ Public Class mdsplash
     ''' import.
     ''' </summary>
     Private Function Import_Data_Companies(ByRef dbImports As IO.StreamReader, ByRef Streamline As String) As Boolean
-        Dim intBasecount As String
+        Dim intBasecount As Integer
 
         Do
             Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
@@ -708,7 +706,7 @@ Public Class mdsplash
     End Function
 
     Private Function Import_Data_People(ByRef dbImports As IO.StreamReader, ByRef Streamline As String) As Boolean
-        Dim intBasecount As String
+        Dim intBasecount As Integer
 
         Do
             Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
@@ -770,7 +768,7 @@ Public Class mdsplash
     End Function
 
     Private Function Import_Data_Servers(ByRef dbImports As IO.StreamReader, ByRef Streamline As String) As Boolean
-        Dim intBasecount As String
+        Dim intBasecount As Integer
 
         Do
             Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
@@ -872,7 +870,7 @@ Public Class mdsplash
     End Function
 
     Private Function Import_Data_MCFiles(ByRef dbImports As IO.StreamReader, ByRef Streamline As String) As Boolean
-        Dim intBasecount As String
+        Dim intBasecount As Integer
 
         Dim idxMCFile As Short
 
@@ -935,14 +933,14 @@ Public Class mdsplash
                                     ' A tag already used by a stored MC file would clash, so the
                                     ' imported file gets a new one.
                                     If Search.db_Data_MCFiles_Tags(Retrieve_MCFTag(.strFile_Data), True, True) Then
-                                        Dim Signature As String = Generate_MCFTag()
+                                        Dim strNew_Tag As String = Generate_MCFTag()
                                         ' New tags are drawn until one differs from this file's
                                         ' current tag. It is then put in front of the data, and
                                         ' the old tag is removed.
-                                        Do Until Signature <> Retrieve_MCFTag(Data_MCFiles(idxMCFile).strFile_Data)
-                                            Signature = Generate_MCFTag()
+                                        Do Until strNew_Tag <> Retrieve_MCFTag(Data_MCFiles(idxMCFile).strFile_Data)
+                                            strNew_Tag = Generate_MCFTag()
                                         Loop
-                                        Data_MCFiles(idxMCFile).strFile_Data = Signature & Remove_MCFTAG(Data_MCFiles(idxMCFile).strFile_Data)
+                                        Data_MCFiles(idxMCFile).strFile_Data = strNew_Tag & Remove_MCFTAG(Data_MCFiles(idxMCFile).strFile_Data)
                                     End If
 
                                     ' The duplicate check uses the full path (directory plus name)
@@ -986,7 +984,7 @@ Public Class mdsplash
     End Function
 
     Private Function Import_Data_Missions(ByRef dbImports As IO.StreamReader, ByRef Streamline As String) As Boolean
-        Dim intBasecount As String
+        Dim intBasecount As Integer
 
         Dim idxMission As Short
 
