@@ -41,12 +41,10 @@ Partial Public Class company
         End If
 
         With Data_Companies(idxData_Companies)
-            ' The extra parentheses pass a copy, so Delete_Data_Servers cannot write back into the
-            ' company's server fields even if its parameter is ByRef.
-            Delete_Data_Servers((.strServer1), "", False)
-            Delete_Data_Servers((.strServer2), "", False)
-            Delete_Data_Servers((.strServer3), "", False)
-            Delete_Data_Servers((.strServer4), "", False)
+            Delete_Data_Servers(.strServer1, "", False)
+            Delete_Data_Servers(.strServer2, "", False)
+            Delete_Data_Servers(.strServer3, "", False)
+            Delete_Data_Servers(.strServer4, "", False)
 
             If Nav.db_Data_Missions("first") = True Then
                 Do
@@ -273,7 +271,6 @@ Partial Public Class company
     ''' </summary>
     Private Sub btnAdd_Server_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd_Server.Click
         Dim frm_Page As New server
-        Dim NewValue As String
 
         If lblServer4.Text <> "" Then
             MessageBox.Show("This company already owns their maximum number of servers.")
@@ -287,31 +284,23 @@ Partial Public Class company
             ' labels and the record unchanged, but Server_Option_Buttons still runs.
             If Search.db_Data_Companies(lstCompanies.Text, False, True) = True Then
                 If lblServer1.Text = "" Then
-                    NewValue = frm_Page.strServer_Name
-                    lblServer1.Text = NewValue
-                    NewValue = frm_Page.strServer_IP
-                    lblServer_IP1.Text = NewValue
+                    lblServer1.Text = frm_Page.strServer_Name
+                    lblServer_IP1.Text = frm_Page.strServer_IP
                     ' The company field stores the server's IP, not its name; the name goes only
                     ' to the label.
-                    Data_Companies(idxData_Companies).strServer1 = NewValue
+                    Data_Companies(idxData_Companies).strServer1 = frm_Page.strServer_IP
                 ElseIf lblServer2.Text = "" Then
-                    NewValue = frm_Page.strServer_Name
-                    lblServer2.Text = NewValue
-                    NewValue = frm_Page.strServer_IP
-                    lblServer_IP2.Text = NewValue
-                    Data_Companies(idxData_Companies).strServer2 = NewValue
+                    lblServer2.Text = frm_Page.strServer_Name
+                    lblServer_IP2.Text = frm_Page.strServer_IP
+                    Data_Companies(idxData_Companies).strServer2 = frm_Page.strServer_IP
                 ElseIf lblServer3.Text = "" Then
-                    NewValue = frm_Page.strServer_Name
-                    lblServer3.Text = NewValue
-                    NewValue = frm_Page.strServer_IP
-                    lblServer_IP3.Text = NewValue
-                    Data_Companies(idxData_Companies).strServer3 = NewValue
+                    lblServer3.Text = frm_Page.strServer_Name
+                    lblServer_IP3.Text = frm_Page.strServer_IP
+                    Data_Companies(idxData_Companies).strServer3 = frm_Page.strServer_IP
                 ElseIf lblServer4.Text = "" Then
-                    NewValue = frm_Page.strServer_Name
-                    lblServer4.Text = NewValue
-                    NewValue = frm_Page.strServer_IP
-                    lblServer_IP4.Text = NewValue
-                    Data_Companies(idxData_Companies).strServer4 = NewValue
+                    lblServer4.Text = frm_Page.strServer_Name
+                    lblServer_IP4.Text = frm_Page.strServer_IP
+                    Data_Companies(idxData_Companies).strServer4 = frm_Page.strServer_IP
                 End If
             End If
             Server_Option_Buttons()
@@ -324,17 +313,14 @@ Partial Public Class company
     ''' </summary>
     Private Sub btnEdit_Server1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server1.Click
         Dim frm_Page As New server
-        Dim NewValue As String
 
         frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer1.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
-                NewValue = frm_Page.strServer_Name
-                lblServer1.Text = NewValue
-                NewValue = frm_Page.strServer_IP
-                lblServer_IP1.Text = NewValue
-                Data_Companies(idxData_Companies).strServer1 = NewValue
+                lblServer1.Text = frm_Page.strServer_Name
+                lblServer_IP1.Text = frm_Page.strServer_IP
+                Data_Companies(idxData_Companies).strServer1 = frm_Page.strServer_IP
                 Server_Option_Buttons()
             End If
         End If
@@ -342,18 +328,15 @@ Partial Public Class company
     End Sub
     Private Sub btnEdit_Server2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server2.Click
         Dim frm_Page As New server
-        Dim NewValue As String
 
         frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer2.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
-                NewValue = frm_Page.strServer_Name
-                lblServer2.Text = NewValue
-                NewValue = frm_Page.strServer_IP
-                lblServer_IP2.Text = NewValue
-                Data_Companies(idxData_Companies).strServer2 = NewValue
+                lblServer2.Text = frm_Page.strServer_Name
+                lblServer_IP2.Text = frm_Page.strServer_IP
+                Data_Companies(idxData_Companies).strServer2 = frm_Page.strServer_IP
                 Server_Option_Buttons()
             End If
         End If
@@ -361,17 +344,14 @@ Partial Public Class company
     End Sub
     Private Sub btnEdit_Server3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server3.Click
         Dim frm_Page As New server
-        Dim NewValue As String
 
         frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer3.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
-                NewValue = frm_Page.strServer_Name
-                lblServer3.Text = NewValue
-                NewValue = frm_Page.strServer_IP
-                lblServer_IP3.Text = NewValue
-                Data_Companies(idxData_Companies).strServer3 = NewValue
+                lblServer3.Text = frm_Page.strServer_Name
+                lblServer_IP3.Text = frm_Page.strServer_IP
+                Data_Companies(idxData_Companies).strServer3 = frm_Page.strServer_IP
                 Server_Option_Buttons()
             End If
         End If
@@ -379,17 +359,14 @@ Partial Public Class company
     End Sub
     Private Sub btnEdit_Server4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_Server4.Click
         Dim frm_Page As New server
-        Dim NewValue As String
 
         frm_Page.strOwned_by_Company = lstCompanies.Text
         frm_Page.Prepare_Existing_Server(lblServer4.Text)
         If frm_Page.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Search.db_Data_Companies(lstCompanies.Text, False, True) Then
-                NewValue = frm_Page.strServer_Name
-                lblServer4.Text = NewValue
-                NewValue = frm_Page.strServer_IP
-                lblServer_IP4.Text = NewValue
-                Data_Companies(idxData_Companies).strServer4 = NewValue
+                lblServer4.Text = frm_Page.strServer_Name
+                lblServer_IP4.Text = frm_Page.strServer_IP
+                Data_Companies(idxData_Companies).strServer4 = frm_Page.strServer_IP
                 Server_Option_Buttons()
             End If
         End If

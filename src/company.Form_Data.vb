@@ -257,9 +257,9 @@ Partial Public Class company
 
     ''' <summary>
     ''' Deletes the server with the given WAN address and points any mission targeting it at
-    ''' In_Action_Replacement.
+    ''' strReplacement_WANIP.
     ''' </summary>
-    Private Sub Delete_Data_Servers(ByVal strWANIP_Address As String, Optional ByVal In_Action_Replacement As String = "", Optional ByVal blnDisplay_Replacements As Boolean = True)
+    Private Sub Delete_Data_Servers(ByVal strWANIP_Address As String, Optional ByVal strReplacement_WANIP As String = "", Optional ByVal blnDisplay_Replacements As Boolean = True)
 
         ' The heading doubles as a marker: if the text is still exactly this after the scan, no
         ' mission was changed and the message box is skipped.
@@ -281,7 +281,7 @@ Partial Public Class company
                             ' With the default replacement of "", each affected mission is left
                             ' with no target server rather than pointing at an address that no
                             ' longer exists.
-                            .strTarget_Server_WANIP = In_Action_Replacement
+                            .strTarget_Server_WANIP = strReplacement_WANIP
 
                             strMissions_Affected = strMissions_Affected & vbNewLine & Data_Missions(idxData_Missions).strMission_Title
 

@@ -20,7 +20,7 @@ Partial Public Class company
 	End Sub
 	
 	Private Sub btnSelect_Agent1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect_Agent1.Click
-		Dim Search_Result As MsgBoxResult
+		Dim Agent_Dialog_Result As MsgBoxResult
 		
 		Dim Assigning_Agent As New Agent
 		
@@ -28,8 +28,8 @@ Partial Public Class company
 		If blnEditing_Mode = True Then
 			
 			Assigning_Agent.Prepare_Existing_Agent(btnSelect_Agent1.Text)
-			Search_Result = Assigning_Agent.ShowDialog
-			If Search_Result = MsgBoxResult.Ok Then
+			Agent_Dialog_Result = Assigning_Agent.ShowDialog
+			If Agent_Dialog_Result = MsgBoxResult.Ok Then
 				
 				' An agent may represent only one company, so an agent already in use is rejected
 				' and the slot keeps its old text.
@@ -45,7 +45,7 @@ Partial Public Class company
 	End Sub
 	
 	Private Sub btnSelect_Agent2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect_Agent2.Click
-		Dim Search_Result As MsgBoxResult
+		Dim Agent_Dialog_Result As MsgBoxResult
 		
 		Dim Assigning_Agent As New Agent
 		
@@ -55,8 +55,8 @@ Partial Public Class company
 			' for slot 1 instead of slot 2.
 			If btnSelect_Agent1.Text = "Select" Then
 				Assigning_Agent.Prepare_Existing_Agent(btnSelect_Agent1.Text)
-				Search_Result = Assigning_Agent.ShowDialog
-				If Search_Result = MsgBoxResult.Ok Then
+				Agent_Dialog_Result = Assigning_Agent.ShowDialog
+				If Agent_Dialog_Result = MsgBoxResult.Ok Then
 					
 					If Unrepresented_Agent(Assigning_Agent.Rep_Agent) = True Then
 						btnSelect_Agent1.Text = Assigning_Agent.Rep_Agent
@@ -67,8 +67,8 @@ Partial Public Class company
 				End If
 			Else
 				Assigning_Agent.Prepare_Existing_Agent(btnSelect_Agent2.Text)
-				Search_Result = Assigning_Agent.ShowDialog
-				If Search_Result = MsgBoxResult.Ok Then
+				Agent_Dialog_Result = Assigning_Agent.ShowDialog
+				If Agent_Dialog_Result = MsgBoxResult.Ok Then
 					
 					If Unrepresented_Agent(Assigning_Agent.Rep_Agent) = True Then
 						btnSelect_Agent2.Text = Assigning_Agent.Rep_Agent
@@ -84,7 +84,7 @@ Partial Public Class company
 	End Sub
 	
 	Private Sub btnSelect_Agent3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect_Agent3.Click
-		Dim Search_Result As MsgBoxResult
+		Dim Agent_Dialog_Result As MsgBoxResult
 		
 		Dim Assigning_Agent As New Agent
 		
@@ -94,8 +94,8 @@ Partial Public Class company
 			' chosen agent, and slot 3 is used only once slots 1 and 2 are filled.
 			If btnSelect_Agent1.Text = "Select" Then
 				Assigning_Agent.Prepare_Existing_Agent(btnSelect_Agent1.Text)
-				Search_Result = Assigning_Agent.ShowDialog
-				If Search_Result = MsgBoxResult.Ok Then
+				Agent_Dialog_Result = Assigning_Agent.ShowDialog
+				If Agent_Dialog_Result = MsgBoxResult.Ok Then
 					
 					If Unrepresented_Agent(Assigning_Agent.Rep_Agent) = True Then
 						btnSelect_Agent1.Text = Assigning_Agent.Rep_Agent
@@ -106,8 +106,8 @@ Partial Public Class company
 				End If
 			ElseIf btnSelect_Agent2.Text = "Select" Then 
 				Assigning_Agent.Prepare_Existing_Agent(btnSelect_Agent2.Text)
-				Search_Result = Assigning_Agent.ShowDialog
-				If Search_Result = MsgBoxResult.Ok Then
+				Agent_Dialog_Result = Assigning_Agent.ShowDialog
+				If Agent_Dialog_Result = MsgBoxResult.Ok Then
 					
 					If Unrepresented_Agent(Assigning_Agent.Rep_Agent) = True Then
 						btnSelect_Agent2.Text = Assigning_Agent.Rep_Agent
@@ -118,8 +118,8 @@ Partial Public Class company
 				End If
 			Else
 				Assigning_Agent.Prepare_Existing_Agent(btnSelect_Agent3.Text)
-				Search_Result = Assigning_Agent.ShowDialog
-				If Search_Result = MsgBoxResult.Ok Then
+				Agent_Dialog_Result = Assigning_Agent.ShowDialog
+				If Agent_Dialog_Result = MsgBoxResult.Ok Then
 					
 					If Unrepresented_Agent(Assigning_Agent.Rep_Agent) = True Then
 						btnSelect_Agent3.Text = Assigning_Agent.Rep_Agent

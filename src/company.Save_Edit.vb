@@ -54,21 +54,21 @@ Partial Public Class company
 						Loop While Nav.db_Data_Missions("next")
 					End If
 					
-					Dim MCData_Browse, MCData_Edit As String
+					Dim strOld_Company_Preset_Tag, strNew_Company_Preset_Tag As String
 					' Mission-file relations store a short, trimmed, lower-cased form of the
 					' company name rather than the full name. Both the old and the new key must be
 					' built the same way, or the comparison below never matches.
-					MCData_Browse = Truncate.Truncate(Data_Companies(idxData_Companies).strName, 8).Trim.ToLower
-					MCData_Edit = Truncate.Truncate(txtCompanyName.Text, 8).Trim.ToLower
+					strOld_Company_Preset_Tag = Truncate.Truncate(Data_Companies(idxData_Companies).strName, 8).Trim.ToLower
+					strNew_Company_Preset_Tag = Truncate.Truncate(txtCompanyName.Text, 8).Trim.ToLower
 					
 					If Nav.db_Data_MCFiles("first") Then
 						Do 
 							' The key sits at character 3 onward, so only characters 3 to 10 are
 							' compared against the old key.
-							If Mid(Data_MCFiles(idxData_MCFiles).strProgram_Relations, 3, 8) = MCData_Browse Then
+							If Mid(Data_MCFiles(idxData_MCFiles).strProgram_Relations, 3, 8) = strOld_Company_Preset_Tag Then
 								' The first two characters are kept and the new key is appended.
 								' Anything after character 10 in the relation string is dropped.
-								Data_MCFiles(idxData_MCFiles).strProgram_Relations = Mid(Data_MCFiles(idxData_MCFiles).strProgram_Relations, 1, 2) & MCData_Edit
+								Data_MCFiles(idxData_MCFiles).strProgram_Relations = Mid(Data_MCFiles(idxData_MCFiles).strProgram_Relations, 1, 2) & strNew_Company_Preset_Tag
 							End If
 						Loop While Nav.db_Data_MCFiles("next")
 					End If

@@ -321,11 +321,11 @@ Partial Public Class company
     Private Function Unrepresented_Agent(ByVal strPerson_Name As String) As Boolean
         ' Nav.db_Data_Companies moves idxData_Companies as it walks the records. The current index
         ' is saved here so it can be skipped and then restored.
-        Dim intCache As Short
+        Dim idxData_Companies_Backup As Short
         Dim IsUnrepresented As Boolean
         ' The company being edited is excluded, so its own agents never count as representing
         ' another company.
-        intCache = idxData_Companies
+        idxData_Companies_Backup = idxData_Companies
         IsUnrepresented = True
         If Nav.db_Data_Companies("first") = True Then
             Do
@@ -333,7 +333,7 @@ Partial Public Class company
                     ' Scanning continues after a match, but the result only ever changes from True
                     ' to False. For example, a name found in company 3 while the current index is
                     ' 5 returns False.
-                    If idxData_Companies <> intCache Then
+                    If idxData_Companies <> idxData_Companies_Backup Then
                         ' An empty strPerson_Name matches any other company with an empty agent
                         ' slot, and then the result is False.
                         If .strAgent1 = strPerson_Name Then
@@ -350,7 +350,7 @@ Partial Public Class company
         End If
         ' The index must be put back. Otherwise the form and the slider handlers would keep
         ' working on whichever record the walk ended on.
-        idxData_Companies = intCache
+        idxData_Companies = idxData_Companies_Backup
         Unrepresented_Agent = IsUnrepresented
     End Function
 

@@ -56,7 +56,7 @@ Public Class server
         cmbAntivirus.Items.AddRange(New Object() {CFG.Antiviruses.AV0, CFG.Antiviruses.AV1, CFG.Antiviruses.AV2, CFG.Antiviruses.AV3, CFG.Antiviruses.AV4, CFG.Antiviruses.AV5})
 
         cmbOS.Items.Clear()
-        For i = 0 To 3
+        For i = 0 To CFG.OS.GetUpperBound(0)
             cmbOS.Items.Add(CFG.OS(i).Name)
         Next
 
