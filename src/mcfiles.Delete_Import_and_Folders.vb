@@ -15,7 +15,7 @@ Partial Public Class mcfiles
             ' Each list entry must end in a five-character index field. Mid$ is 1-based, so
             ' Mid$(s, Len(s) - 4, 5) takes the last five characters. For example, "notes.txt   12"
             ' yields "   12", which trims to 12.
-            idxData_MCFiles = CShort(Mid$(lstPool_Files.SelectedItems.Item(CShort(intcounter)), Len(lstPool_Files.SelectedItems.Item(CShort(intcounter))) - 4, 5).Trim)
+            idxData_MCFiles = CShort(Mid$(lstPool_Files.SelectedItems.Item(intcounter), Len(lstPool_Files.SelectedItems.Item(intcounter)) - 4, 5).Trim)
             strTag = Retrieve_MCFTag(Data_MCFiles(idxData_MCFiles).strFile_Data)
             ' An empty tag would equal the Tag of every unused mission slot. Skipping the mission
             ' scan here keeps those slots from being wiped.
@@ -171,13 +171,13 @@ RemoveData:
                 ' Offset counts earlier failed reads, so successful files are packed from slot 1
                 ' without gaps. For files A, B and C with B failing, A goes to slot 1 and C to
                 ' slot 2 (2 + 1 - 1).
-                If Read_External_File(CStr(OpenFiles.FileNames.GetValue(intcounter)), strData(intcounter + 1 - Offset), length(intcounter + 1 - Offset)) Then
+                If Read_External_File(OpenFiles.FileNames(intcounter), strData(intcounter + 1 - Offset), length(intcounter + 1 - Offset)) Then
                     ' The 25000-character cap is applied before tab expansion.
                     strData(intcounter + 1 - Offset) = Truncate.Truncate(strData(intcounter + 1 - Offset), 25000)
                     ' Each tab becomes five spaces, so the stored text can exceed the cap. For
                     ' example, 25000 characters containing 10 tabs become 25040.
                     If strData(intcounter + 1 - Offset) <> "" Then strData(intcounter + 1 - Offset) = strData(intcounter + 1 - Offset).Replace(vbTab, "     ")
-                    strName(intcounter + 1 - Offset) = Truncate.Truncate(Trim_Filename(CStr(OpenFiles.FileNames.GetValue(intcounter))), 30)
+                    strName(intcounter + 1 - Offset) = Truncate.Truncate(Trim_Filename(OpenFiles.FileNames(intcounter)), 30)
                 Else
                     ' A failed file gets no name, so its row is not filled.
                     Offset += 1

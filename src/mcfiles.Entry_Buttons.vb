@@ -503,8 +503,8 @@ Partial Public Class mcfiles
     ''' <summary>
     ''' One handler serves all eight size boxes and clears the record when any of them loses focus.
     ''' </summary>
-    Private Sub txtSize1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSize1.Leave, txtSize2.Leave, txtSize3.Leave, txtSize4.Leave, txtSize5.Leave, txtSize6.Leave, txtSize7.Leave, txtSize8.Leave
-        intSize_IN_Focused = CType(0, Byte)
+    Private Sub txtSize_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSize1.Leave, txtSize2.Leave, txtSize3.Leave, txtSize4.Leave, txtSize5.Leave, txtSize6.Leave, txtSize7.Leave, txtSize8.Leave
+        intSize_IN_Focused = 0
     End Sub
 
 End Class

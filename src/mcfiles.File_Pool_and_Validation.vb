@@ -11,7 +11,7 @@ Partial Public Class mcfiles
     ''' </summary>
     Public Sub Download_File_Pool()
         Dim strType As String
-        Dim strTemp As String
+        Dim strPool_Entry As String
 
         lstPool_Files.Items.Clear()
 
@@ -34,34 +34,34 @@ Partial Public Class mcfiles
                             If strType = "" Or Mid(.strProgram_Relations, 1, 2) = strType Then
 
                                 ' The widths follow the columns of lblPool_Label.
-                                strTemp = GDM.Inflate.Inflate(.strFile_Directory & .strFile_Name & .strFile_Type, 49, False, " "c)
-                                strTemp &= GDM.Inflate.Inflate(.intFile_Size & "kb", 11, False, " "c)
-                                strTemp &= GDM.Inflate.Inflate(.intEncrypted, 3, False, " "c)
-                                strTemp &= GDM.Inflate.Inflate(.intCompressed, 3, False, " "c)
+                                strPool_Entry = GDM.Inflate.Inflate(.strFile_Directory & .strFile_Name & .strFile_Type, 49, False, " "c)
+                                strPool_Entry &= GDM.Inflate.Inflate(.intFile_Size & "kb", 11, False, " "c)
+                                strPool_Entry &= GDM.Inflate.Inflate(.intEncrypted, 3, False, " "c)
+                                strPool_Entry &= GDM.Inflate.Inflate(.intCompressed, 3, False, " "c)
                                 ' D is 1 when the file holds data besides its tag.
                                 If Remove_MCFTAG(.strFile_Data) = "" Then
-                                    strTemp &= GDM.Inflate.Inflate(0, 5, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate(0, 5, False, " "c)
                                 Else
-                                    strTemp &= GDM.Inflate.Inflate(1, 5, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate(1, 5, False, " "c)
                                 End If
 
                                 If Mid(.strProgram_Relations, 1, 2) = "d*" Then
-                                    strTemp &= GDM.Inflate.Inflate("Destroy", 15, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate("Destroy", 15, False, " "c)
                                 ElseIf Mid(.strProgram_Relations, 1, 2) = "m*" Then
-                                    strTemp &= GDM.Inflate.Inflate("Modify", 15, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate("Modify", 15, False, " "c)
                                 ElseIf Mid(.strProgram_Relations, 1, 2) = "r*" Then
-                                    strTemp &= GDM.Inflate.Inflate("Replacer", 15, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate("Replacer", 15, False, " "c)
                                 ElseIf Mid(.strProgram_Relations, 1, 2) = "e*" Then
-                                    strTemp &= GDM.Inflate.Inflate("Replacee", 15, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate("Replacee", 15, False, " "c)
                                 ElseIf Mid(.strProgram_Relations, 1, 2) = "s*" Then
-                                    strTemp &= GDM.Inflate.Inflate("Steal", 15, False, " "c)
+                                    strPool_Entry &= GDM.Inflate.Inflate("Steal", 15, False, " "c)
                                 End If
 
                                 ' The index must stay last: it is read back as the row's last five
                                 ' characters.
-                                strTemp &= GDM.Inflate.Inflate(idxData_MCFiles, 5, True, " "c)
+                                strPool_Entry &= GDM.Inflate.Inflate(idxData_MCFiles, 5, True, " "c)
 
-                                lstPool_Files.Items.Add(strTemp)
+                                lstPool_Files.Items.Add(strPool_Entry)
                             End If
                         End If
                     End If
