@@ -229,11 +229,11 @@ Partial Public Class mdesigner
     Private Sub btnGenerate_Dialogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate_Dialog.Click
 
         Dim Generator As New Mission_Dialogs
-        Dim idxEntry, idxServer_Entry, idxFunder, idxTarget_Company, idxTarget_Server, idxMCFile_Type As Int16
+        Dim idxEntry, idxServer_Entry, idxFunder, idxTarget_Company, idxTarget_Server, idxMCFile_Entry As Int16
         Dim intAdvancement, intHighest, idxHighest As Int16
         ' Slots 1 to 4 count the file types s, d, m and r. Slot 0 is never used.
         Dim intMC_Files(4) As Int16
-        Dim strInsertion_Key(20) As String
+        Dim strMCF_Tags(20) As String
 
         ' The keys on screen go into their slot before the briefing reads the key arrays.
         Store_MCF_Keys()
@@ -242,7 +242,7 @@ Partial Public Class mdesigner
         ' text is generated.
         idxEntry = idxData_Companies
         idxServer_Entry = idxData_Servers
-        idxMCFile_Type = idxData_MCFiles
+        idxMCFile_Entry = idxData_MCFiles
 
         If Search.db_Data_Companies(lstFunder.Text, False, True) Then
             idxFunder = idxData_Companies
@@ -288,9 +288,9 @@ Partial Public Class mdesigner
                     ' The file index is the last five characters of the list entry, trimmed. An
                     ' entry ending in "   12" gives index 12.
                     idxData_MCFiles = Mid(lstMCFiles.Items(intCount), Len(lstMCFiles.Items(intCount)) - 4, 5).Trim
-                    ' Slot 0 of strInsertion_Key is never filled, so file n of the list goes in
+                    ' Slot 0 of strMCF_Tags is never filled, so file n of the list goes in
                     ' slot n+1. The 20-file limit fits slots 1 to 20 of this 21-element array.
-                    strInsertion_Key(intCount + 1) = Retrieve_MCFTag(idxData_MCFiles, True)
+                    strMCF_Tags(intCount + 1) = Retrieve_MCFTag(idxData_MCFiles, True)
 
                     Select Case Retrieve_MCFTag_Type(idxData_MCFiles, True, True)
                         Case "s" : intMC_Files(1) += 1
@@ -337,15 +337,15 @@ Partial Public Class mdesigner
 
         ' The mode picks which text is generated: 0 briefing, 1 success news, 2 failure news, 3
         ' success e-mail, 4 failure e-mail. Only that one text is replaced.
-        If intDialog_Mode = 0 Then
-            strBriefing = Multiline_Converter.Converter(Generator.Briefing(idxFunder, idxTarget_Company, idxTarget_Server, intAdvancement, btnDeadline.Text, strInsertion_Key, strInsertion_Keys, strRemoval_Keys, False), False, False)
-        ElseIf intDialog_Mode = 3 Then
+        If intDialog_Mode = Dialog_Modes.Briefing Then
+            strBriefing = Multiline_Converter.Converter(Generator.Briefing(idxFunder, idxTarget_Company, idxTarget_Server, intAdvancement, btnDeadline.Text, strMCF_Tags, strInsertion_Keys, strRemoval_Keys, False), False, False)
+        ElseIf intDialog_Mode = Dialog_Modes.EMail_Successfull Then
             strEMail_Successfull = Multiline_Converter.Converter(Generator.Success_Email(idxFunder, idxTarget_Company, idxTarget_Server, intAdvancement, False), False, False)
-        ElseIf intDialog_Mode = 4 Then
+        ElseIf intDialog_Mode = Dialog_Modes.EMail_Unsuccessfull Then
             strEMail_Failure = Multiline_Converter.Converter(Generator.Failure_Email(idxFunder, idxTarget_Company, idxTarget_Server, intAdvancement, False), False, False)
-        ElseIf intDialog_Mode = 1 Then
+        ElseIf intDialog_Mode = Dialog_Modes.News_Successfull Then
             strBroadcast_Successfull = Multiline_Converter.Converter(Generator.Successfull_News(idxFunder, idxTarget_Company, idxTarget_Server, intAdvancement, False), False, False)
-        ElseIf intDialog_Mode = 2 Then
+        ElseIf intDialog_Mode = Dialog_Modes.News_Unsuccessfull Then
             strBroadcast_Failure = Multiline_Converter.Converter(Generator.Unsuccessfull_News(idxTarget_Company, idxTarget_Server, False), False, False)
         End If
 
@@ -355,7 +355,7 @@ Partial Public Class mdesigner
 
         idxData_Companies = idxEntry
         idxData_Servers = idxServer_Entry
-        idxData_MCFiles = idxMCFile_Type
+        idxData_MCFiles = idxMCFile_Entry
 
     End Sub
     Private Sub btnDeadline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeadline.Click
@@ -411,7 +411,7 @@ Partial Public Class mdesigner
         ' The current text must be stored before the mode changes, or edits in the old mode are
         ' lost. It must be loaded only after the change.
         Save_Current_Mission_Dialog()
-        intDialog_Mode = 0
+        intDialog_Mode = Dialog_Modes.Briefing
         Load_Current_Mission_Dialog()
 
     End Sub
@@ -438,7 +438,7 @@ Partial Public Class mdesigner
         btnNews_Successfull.Visible = False
         btnNews_Failure.Visible = False
         Save_Current_Mission_Dialog()
-        intDialog_Mode = 1
+        intDialog_Mode = Dialog_Modes.News_Successfull
         Load_Current_Mission_Dialog()
 
     End Sub
@@ -449,7 +449,7 @@ Partial Public Class mdesigner
         btnNews_Failure.Visible = False
         btnNews_Successfull.Visible = False
         Save_Current_Mission_Dialog()
-        intDialog_Mode = 2
+        intDialog_Mode = Dialog_Modes.News_Unsuccessfull
         Load_Current_Mission_Dialog()
 
     End Sub
@@ -475,7 +475,7 @@ Partial Public Class mdesigner
         btnEMail_Successful.Visible = False
         btnEMail_Failure.Visible = False
         Save_Current_Mission_Dialog()
-        intDialog_Mode = 3
+        intDialog_Mode = Dialog_Modes.EMail_Successfull
         Load_Current_Mission_Dialog()
 
     End Sub
@@ -486,7 +486,7 @@ Partial Public Class mdesigner
         btnEMail_Failure.Visible = False
         btnEMail_Successful.Visible = False
         Save_Current_Mission_Dialog()
-        intDialog_Mode = 4
+        intDialog_Mode = Dialog_Modes.EMail_Unsuccessfull
         Load_Current_Mission_Dialog()
 
     End Sub
@@ -494,11 +494,11 @@ Partial Public Class mdesigner
     Private Sub Refresh_Dialog_Title()
 
         ' The number is the characters left: MaxLength 500 with 120 typed shows 380.
-        If intDialog_Mode = 0 Then lblDialog.Text = "Mission Briefing Dialog " & txtDialog.MaxLength - Len(txtDialog.Text)
-        If intDialog_Mode = 1 Then lblDialog.Text = "Mission Successfull News Broadcast " & txtDialog.MaxLength - Len(txtDialog.Text)
-        If intDialog_Mode = 2 Then lblDialog.Text = "Mission Failure News Broadcast " & txtDialog.MaxLength - Len(txtDialog.Text)
-        If intDialog_Mode = 3 Then lblDialog.Text = "Mission Successfull E-Mail Reply " & txtDialog.MaxLength - Len(txtDialog.Text)
-        If intDialog_Mode = 4 Then lblDialog.Text = "Mission Failure E-Mail Reply " & txtDialog.MaxLength - Len(txtDialog.Text)
+        If intDialog_Mode = Dialog_Modes.Briefing Then lblDialog.Text = "Mission Briefing Dialog " & txtDialog.MaxLength - Len(txtDialog.Text)
+        If intDialog_Mode = Dialog_Modes.News_Successfull Then lblDialog.Text = "Mission Successfull News Broadcast " & txtDialog.MaxLength - Len(txtDialog.Text)
+        If intDialog_Mode = Dialog_Modes.News_Unsuccessfull Then lblDialog.Text = "Mission Failure News Broadcast " & txtDialog.MaxLength - Len(txtDialog.Text)
+        If intDialog_Mode = Dialog_Modes.EMail_Successfull Then lblDialog.Text = "Mission Successfull E-Mail Reply " & txtDialog.MaxLength - Len(txtDialog.Text)
+        If intDialog_Mode = Dialog_Modes.EMail_Unsuccessfull Then lblDialog.Text = "Mission Failure E-Mail Reply " & txtDialog.MaxLength - Len(txtDialog.Text)
 
     End Sub
     Private Sub Reset_Dialog_Buttons()
@@ -514,15 +514,15 @@ Partial Public Class mdesigner
     End Sub
     Private Sub Save_Current_Mission_Dialog()
 
-        If intDialog_Mode = 0 Then
+        If intDialog_Mode = Dialog_Modes.Briefing Then
             strBriefing = txtDialog.Text
-        ElseIf intDialog_Mode = 1 Then
+        ElseIf intDialog_Mode = Dialog_Modes.News_Successfull Then
             strBroadcast_Successfull = txtDialog.Text
-        ElseIf intDialog_Mode = 2 Then
+        ElseIf intDialog_Mode = Dialog_Modes.News_Unsuccessfull Then
             strBroadcast_Failure = txtDialog.Text
-        ElseIf intDialog_Mode = 3 Then
+        ElseIf intDialog_Mode = Dialog_Modes.EMail_Successfull Then
             strEMail_Successfull = txtDialog.Text
-        ElseIf intDialog_Mode = 4 Then
+        ElseIf intDialog_Mode = Dialog_Modes.EMail_Unsuccessfull Then
             strEMail_Failure = txtDialog.Text
         End If
 
@@ -531,15 +531,15 @@ Partial Public Class mdesigner
 
         txtDialog.Clear()
 
-        If intDialog_Mode = 0 Then
+        If intDialog_Mode = Dialog_Modes.Briefing Then
             txtDialog.Text = strBriefing
-        ElseIf intDialog_Mode = 1 Then
+        ElseIf intDialog_Mode = Dialog_Modes.News_Successfull Then
             txtDialog.Text = strBroadcast_Successfull
-        ElseIf intDialog_Mode = 2 Then
+        ElseIf intDialog_Mode = Dialog_Modes.News_Unsuccessfull Then
             txtDialog.Text = strBroadcast_Failure
-        ElseIf intDialog_Mode = 3 Then
+        ElseIf intDialog_Mode = Dialog_Modes.EMail_Successfull Then
             txtDialog.Text = strEMail_Successfull
-        ElseIf intDialog_Mode = 4 Then
+        ElseIf intDialog_Mode = Dialog_Modes.EMail_Unsuccessfull Then
             txtDialog.Text = strEMail_Failure
         End If
 
@@ -549,7 +549,7 @@ Partial Public Class mdesigner
 
     Private Sub btnAdd_MCFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstPool_Files.DoubleClick, btnAdd_MCFile.Click
 
-        Dim intTarget, intPair As Int16
+        Dim idxReplacee, idxReplacer As Int16
         Dim strFile_Path As String
 
         If lstPool_Files.SelectedIndex < 0 Then Exit Sub
@@ -586,14 +586,14 @@ Partial Public Class mdesigner
             strFile_Path = Data_MCFiles(idxData_MCFiles).strFile_Directory + Data_MCFiles(idxData_MCFiles).strFile_Name
 
             If Search.db_Data_MCFiles(strFile_Path, "e*" & Inflate.Inflate(lstTarget_Company.Text, 8, False, " "c).ToLower, False, True) Then
-                intTarget = idxData_MCFiles
+                idxReplacee = idxData_MCFiles
                 If HAS_Embedded_Value.HAS_Embedded_Value(lstPool_Files.Text, "Replacee ", False) Then lstPool_Files.Items.RemoveAt(lstPool_Files.SelectedIndex)
             Else
                 MessageBox.Show("There is no Replacee File to accompany the Replacer", "Missing Replacee", MessageBoxButtons.OK)
                 Exit Sub
             End If
             If Search.db_Data_MCFiles(strFile_Path, "r*" & Inflate.Inflate(lstTarget_Company.Text, 8, False, " "c).ToLower, False, True) Then
-                intPair = idxData_MCFiles
+                idxReplacer = idxData_MCFiles
                 If HAS_Embedded_Value.HAS_Embedded_Value(lstPool_Files.Text, "Replacer ", False) Then lstPool_Files.Items.RemoveAt(lstPool_Files.SelectedIndex)
             Else
                 MessageBox.Show("There is no Replacer File to accompany the Replacee", "Missing Replacer", MessageBoxButtons.OK)
@@ -609,8 +609,8 @@ Partial Public Class mdesigner
                 strRemoval_Keys(lstMCFiles.Items.Count + 2) = ""
                 ' The replacee is added just before its replacer. Removal relies on this order to
                 ' drop both.
-                Append_MCFiles_List(intTarget)
-                Append_MCFiles_List(intPair)
+                Append_MCFiles_List(idxReplacee)
+                Append_MCFiles_List(idxReplacer)
             Else
                 MessageBox.Show("You have selected the maximum ammount of Mission Critical files this Mission can contain.", "Maximum Reached", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Download_File_Pool()
@@ -631,11 +631,11 @@ Partial Public Class mdesigner
     End Sub
     Private Sub btnRemove_MCFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstMCFiles.DoubleClick, btnRemove_MCFile.Click
 
-        Dim idxEntry, intPair As Int16
+        Dim idxEntry, idxSelected_Slot As Int16
 
         ' idxEntry is the 1-based key slot of the selected entry.
         idxEntry = lstMCFiles.SelectedIndex + 1
-        intPair = idxEntry
+        idxSelected_Slot = idxEntry
 
         If lstMCFiles.SelectedIndex >= 0 Then
 
@@ -651,7 +651,7 @@ Partial Public Class mdesigner
                     idxEntry += 1
                 Loop
 
-                idxEntry = intPair
+                idxEntry = idxSelected_Slot
                 lstMCFiles.Items.RemoveAt(idxEntry - 1)
                 Do Until idxEntry = strInsertion_Keys.GetLength(0) - 1
                     strInsertion_Keys(idxEntry) = strInsertion_Keys(idxEntry + 1)
@@ -672,7 +672,7 @@ Partial Public Class mdesigner
                     idxEntry += 1
                 Loop
 
-                idxEntry = intPair - 1
+                idxEntry = idxSelected_Slot - 1
                 lstMCFiles.Items.RemoveAt(idxEntry - 1)
                 Do Until idxEntry = strInsertion_Keys.GetLength(0) - 1
                     strInsertion_Keys(idxEntry) = strInsertion_Keys(idxEntry + 1)

@@ -83,8 +83,8 @@ Partial Public Class mdesigner
 
 #Region ":: General Subroutines"
 
-    Private Sub Display_MOD_Keys(ByVal Enabled As Boolean)
-        If Enabled = True Then
+    Private Sub Display_MOD_Keys(ByVal blnShow As Boolean)
+        If blnShow = True Then
             ' Shown, the pool list ends 8 pixels above the panel; hidden, it reaches the panel's
             ' bottom edge. With pool Top 50, panel Top 300 and Height 100, that gives 242 and 350.
             lstPool_Files.Height = pnlKeys.Top - 8 - lstPool_Files.Top
@@ -106,7 +106,6 @@ Partial Public Class mdesigner
         ' Filling the funders disables the target lists; Fill_Target_Company_List enables them
         ' again.
         lstTarget_Company.Enabled = False
-        lstTarget_Server.Enabled = False
         lstTarget_Server.Enabled = False
 
         If blnGame_Only_Override = True Then
@@ -163,13 +162,12 @@ Partial Public Class mdesigner
 
     Private Sub Fill_Target_Company_List(Optional ByVal strSelect_Item As String = "")
         'Purpose: Filter out the chosen company into the target company list
-        '****UPDATE: Dissallow mission designers to choose a server from their own company.
+        'Mission designers cannot choose a server from their own company.
         Dim blnSelected As Boolean
         Dim intCtr As Int16
 
         lstTarget_Company.Items.Clear()
         lstTarget_Company.Enabled = True
-        lstTarget_Server.Enabled = True
         lstTarget_Server.Enabled = True
 
         If blnGame_Only_Override = True Then
@@ -765,7 +763,7 @@ Partial Public Class mdesigner
                 strEMail_Failure = Multiline_Converter.Converter(.strEMail_Failure, False, True)
 
                 ' Mode 0 goes with the briefing text shown in txtDialog.
-                intDialog_Mode = 0
+                intDialog_Mode = Dialog_Modes.Briefing
                 txtDialog.Text = strBriefing
 
                 Reset_Dialog_Buttons()

@@ -95,9 +95,9 @@ Partial Public Class mdesigner
     ''' False, the Boolean default.
     ''' </summary>
     Private Function Save_Mission() As Boolean
-        Dim _Edit_Mode_Valid As Boolean
+        Dim blnRecord_Ready As Boolean
 
-        Dim _Program_Sequence As Short
+        Dim shtMCFile_Row As Short
 
         Store_MCF_Keys()
 
@@ -111,7 +111,7 @@ Partial Public Class mdesigner
                     ' This runs whenever the original record exists, even if the title is
                     ' unchanged, and before any field of the record is written.
                     Unique_Mission_Title_Changed(strEdit_Mode_Original_Mission_Title, txtMission_Title.Text)
-                    _Edit_Mode_Valid = True
+                    blnRecord_Ready = True
                 End If
 
             Else
@@ -123,13 +123,13 @@ Partial Public Class mdesigner
             End If
 
 
-            If _Edit_Mode_Valid = False Then
+            If blnRecord_Ready = False Then
                 ' This runs for new missions and for edits whose original record was not found.
                 ' Both record counters rise only when a free record is obtained.
                 If GDM.Nav.db_Data_Missions("null") = True Then
                     GDM.intData_Missions_Records = GDM.intData_Missions_Records + 1
                     GDM.intData_Missions_Actual_Records = GDM.intData_Missions_Actual_Records + 1
-                    _Edit_Mode_Valid = True
+                    blnRecord_Ready = True
                 End If
             End If
 
@@ -137,7 +137,7 @@ Partial Public Class mdesigner
             ' Nothing in this method sets idxData_Missions. The search or navigation call that
             ' succeeded above must leave it on the record to be filled, or another mission is
             ' overwritten.
-            If _Edit_Mode_Valid = True Then
+            If blnRecord_Ready = True Then
                 With GDM.Data_Missions(GDM.idxData_Missions)
                     .blnActive_Record = True
 
@@ -193,7 +193,7 @@ Partial Public Class mdesigner
                     .strEMail_Successfull = GDM.Multiline_Converter.Converter(strEMail_Successfull, True, False)
                     .strEMail_Failure = GDM.Multiline_Converter.Converter(strEMail_Failure, True, False)
 
-                    ' Slot N takes the Nth list row, because _Program_Sequence starts at 0 and
+                    ' Slot N takes the Nth list row, because shtMCFile_Row starts at 0 and
                     ' advances once per filled slot. The key arrays are read at N itself, so
                     ' element 0 of each is never used. Both arrays need an upper bound at least
                     ' equal to the row count, up to 20.
@@ -203,8 +203,8 @@ Partial Public Class mdesigner
                         ' 4, 5) = "   17", so idxData_MCFiles becomes 17. The index must stay the
                         ' final column of every row in lstMCFiles, or this picks up other column
                         ' text and the conversion to a number fails.
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         ' When saving ends, idxData_MCFiles is left on the last file written.
                         .MCFiles.Tag1 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
@@ -220,8 +220,8 @@ Partial Public Class mdesigner
 
 
                     If lstMCFiles.Items.Count >= 2 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag2 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion2 = strInsertion_Keys(2)
@@ -234,8 +234,8 @@ Partial Public Class mdesigner
 
 
                     If lstMCFiles.Items.Count >= 3 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag3 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion3 = strInsertion_Keys(3)
@@ -247,8 +247,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 4 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag4 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion4 = strInsertion_Keys(4)
@@ -261,8 +261,8 @@ Partial Public Class mdesigner
 
 
                     If lstMCFiles.Items.Count >= 5 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag5 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion5 = strInsertion_Keys(5)
@@ -275,8 +275,8 @@ Partial Public Class mdesigner
 
 
                     If lstMCFiles.Items.Count >= 6 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag6 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion6 = strInsertion_Keys(6)
@@ -288,8 +288,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 7 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag7 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion7 = strInsertion_Keys(7)
@@ -301,8 +301,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 8 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag8 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion8 = strInsertion_Keys(8)
@@ -314,8 +314,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 9 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag9 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion9 = strInsertion_Keys(9)
@@ -327,8 +327,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 10 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag10 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion10 = strInsertion_Keys(10)
@@ -340,8 +340,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 11 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag11 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion11 = strInsertion_Keys(11)
@@ -353,8 +353,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 12 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag12 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion12 = strInsertion_Keys(12)
@@ -366,8 +366,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 13 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag13 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion13 = strInsertion_Keys(13)
@@ -379,8 +379,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 14 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag14 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion14 = strInsertion_Keys(14)
@@ -392,8 +392,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 15 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag15 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion15 = strInsertion_Keys(15)
@@ -405,8 +405,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 16 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag16 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion16 = strInsertion_Keys(16)
@@ -418,8 +418,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 17 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag17 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion17 = strInsertion_Keys(17)
@@ -431,8 +431,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 18 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag18 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion18 = strInsertion_Keys(18)
@@ -444,8 +444,8 @@ Partial Public Class mdesigner
                     End If
 
                     If lstMCFiles.Items.Count >= 19 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag19 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion19 = strInsertion_Keys(19)
@@ -458,8 +458,8 @@ Partial Public Class mdesigner
 
                     ' There are only twenty slots. Rows beyond the twentieth are not saved.
                     If lstMCFiles.Items.Count >= 20 Then
-                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(_Program_Sequence), Len(lstMCFiles.Items.Item(_Program_Sequence)) - 4, 5).Trim
-                        _Program_Sequence = _Program_Sequence + 1
+                        GDM.idxData_MCFiles = Mid(lstMCFiles.Items.Item(shtMCFile_Row), Len(lstMCFiles.Items.Item(shtMCFile_Row)) - 4, 5).Trim
+                        shtMCFile_Row = shtMCFile_Row + 1
 
                         .MCFiles.Tag20 = GDM.Retrieve_MCFTag(GDM.idxData_MCFiles, True)
                         .MCFiles.Insertion20 = strInsertion_Keys(20)

@@ -35,9 +35,9 @@ Partial Public Class mdesigner
 
 #Region "Unique Mission Title has been changed"
     Private Sub Unique_Mission_Title_Changed(ByVal strOLD_ID_KEY As String, ByVal strNEW_ID_KEY As String)
-        Dim intMIssions As Int16
+        Dim idxMission_Entry As Int16
         ' A DATA ITEM HAS A DIFFERENT UNIQUE IDENTIFIER NOW AND IS BEING REFERENCED.
-        intMIssions = idxData_Missions
+        idxMission_Entry = idxData_Missions
         If strOLD_ID_KEY = "" Then Exit Sub
         If strNEW_ID_KEY = "" Then Exit Sub
         If strOLD_ID_KEY = strNEW_ID_KEY Then Exit Sub
@@ -50,7 +50,7 @@ Partial Public Class mdesigner
         End If
         ' Puts back the record index saved before the scan, because stepping with "first" and
         ' "next" moves the shared idxData_Missions. The early exits above leave it untouched.
-        idxData_Missions = intMIssions
+        idxData_Missions = idxMission_Entry
     End Sub
 
 #End Region

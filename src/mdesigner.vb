@@ -154,7 +154,7 @@ Partial Public Class mdesigner
 
     'Mission Dialog Details Storage
     '----------------------------------------------------
-    Dim intDialog_Mode As Short = 0 'Flag to indicate which dialog is currently displayed
+    Dim intDialog_Mode As Short = Dialog_Modes.Briefing 'Flag to indicate which dialog is currently displayed
     ''' <summary>
     ''' One As clause types all five names as String. Each starts as Nothing, so code reading a text
     ''' that was never assigned must allow for Nothing rather than an empty string. Each dialog's
