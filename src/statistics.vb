@@ -136,7 +136,6 @@ Public Class statistics
     ''' shares. Each box's own handler draws its columns from X_Start on.
     ''' </summary>
     Private Sub Paint_Company_Listings(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picAffiliations.Paint, picDomination.Paint, picAffiliation_Groups.Paint, picMarket_Value.Paint
-        Dim Row_1 As Short
         Dim fnt As Font
         Dim fb As SolidBrush
         Dim fg As SolidBrush
@@ -145,7 +144,6 @@ Public Class statistics
         fnt = New Font("Courier New", 9.75!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
         fg = New SolidBrush(Color.FromArgb(64, 0, 0))
         fb = New SolidBrush(Color.FromArgb(64, 64, 64))
-        Row_1 = 0
 
         'Draw Column Headings
         e.Graphics.DrawString("Company Names", fnt, Brushes.Navy, Comp_Names.X, Comp_Names.Y)
@@ -164,23 +162,22 @@ Public Class statistics
                 e.Graphics.DrawString(PadLeft.Pad(CStr(i + 1), 2) & ") " & Truncate.Truncate(Companies(i).strName, 26), fnt, Brushes.WhiteSmoke, Comp_Names.X, Y)
                 e.Graphics.DrawString("$" & CStr(Companies(i).intAssets), fnt, Brushes.WhiteSmoke, Assets.X, Y)
             Else
-                ' Row_1 is always 0, so the run totals start on the row the first inactive slot
-                ' would have used.
-                Y = ((Row_Height + 1) * (i + Row_1)) + Y_Start
+                ' The run totals start on the row the first inactive slot would have used.
+                Y = ((Row_Height + 1) * i) + Y_Start
                 e.Graphics.DrawString("Batch " & total_generate_missions, fnt, Brushes.Navy, Comp_Names.X, Y)
-                Y = ((Row_Height + 1) * (i + Row_1 + 1)) + Y_Start
+                Y = ((Row_Height + 1) * (i + 1)) + Y_Start
                 e.Graphics.DrawString(Inflate.Inflate(CStr(Internal_Sector_Missions), 8, False, " "c), fnt, Brushes.Navy, Comp_Names.X, Y)
                 e.Graphics.DrawString("Total Internal Sector Missions", verdana, Brushes.Navy, Comp_Names.X + 60, Y)
-                Y = ((Row_Height + 1) * (i + Row_1 + 2)) + Y_Start
+                Y = ((Row_Height + 1) * (i + 2)) + Y_Start
                 e.Graphics.DrawString(Inflate.Inflate(CStr(Total_Retaliations), 8, False, " "c), fnt, Brushes.Navy, Comp_Names.X, Y)
                 e.Graphics.DrawString("Total Affiliate Retaliations", verdana, Brushes.Navy, Comp_Names.X + 60, Y)
-                Y = ((Row_Height + 1) * (i + Row_1 + 3)) + Y_Start
+                Y = ((Row_Height + 1) * (i + 3)) + Y_Start
                 e.Graphics.DrawString(Inflate.Inflate(CStr(Level1_Associations), 8, False, " "c), fnt, Brushes.Navy, Comp_Names.X, Y)
                 e.Graphics.DrawString("Total Level 1 Cross Associations ", verdana, Brushes.Navy, Comp_Names.X + 60, Y)
-                Y = ((Row_Height + 1) * (i + Row_1 + 4)) + Y_Start
+                Y = ((Row_Height + 1) * (i + 4)) + Y_Start
                 e.Graphics.DrawString(Inflate.Inflate(CStr(Level2_Associations), 8, False, " "c), fnt, Brushes.Navy, Comp_Names.X, Y)
                 e.Graphics.DrawString("Total Level 2 Cross Associations ", verdana, Brushes.Navy, Comp_Names.X + 60, Y)
-                Y = ((Row_Height + 1) * (i + Row_1 + 5)) + Y_Start
+                Y = ((Row_Height + 1) * (i + 5)) + Y_Start
                 e.Graphics.DrawString(Inflate.Inflate(CStr(Level3_Associations), 8, False, " "c), fnt, Brushes.Navy, Comp_Names.X, Y)
                 e.Graphics.DrawString("Total Level 3 Cross Associations ", verdana, Brushes.Navy, Comp_Names.X + 60, Y)
                 Exit For
@@ -198,7 +195,6 @@ Public Class statistics
         Dim rect As Rectangle
         Dim Groups(120) As String
         Dim c As Short
-        Dim a As Short
         Dim Y_Adj As Short
         Dim grp As Short
         Dim x As Short
@@ -207,7 +203,6 @@ Public Class statistics
         fnt = New Font("Courier New", 7.75!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
         fb = New SolidBrush(Color.FromArgb(200, 255, 255, 255))
         rect = New Rectangle
-        a = 0
         Y_Adj = Y_Start
         rect.Width = 16
         rect.Height = Comp_Names.Height
@@ -331,8 +326,6 @@ Public Class statistics
         Dim rect As Rectangle
         Dim Groups(120) As String
         Dim c As Short
-        Dim a As Short
-        Dim Y_Adj As Short
         Dim SD As Short
         Dim x As Short
 
@@ -340,8 +333,6 @@ Public Class statistics
         fg = New SolidBrush(Color.FromArgb(64, 0, 0))
         fb = New SolidBrush(Color.FromArgb(64, 64, 64))
         rect = New Rectangle
-        a = 0
-        Y_Adj = Y_Start
         SD = All_Sectors_Total()
         rect.X = X_Start
         rect.Y = Y_Start
@@ -370,9 +361,9 @@ Public Class statistics
                             e.Graphics.FillRectangle(Fill, rect)
                             e.Graphics.DrawString(ParseList(x) + 1, fnt, Brushes.WhiteSmoke, rect.X, rect.Y)
                         Else
-                            Dim fnt1 As SolidBrush
-                            fnt1 = New SolidBrush(Color.FromArgb(30, 30, 30))
-                            e.Graphics.FillRectangle(fnt1, rect)
+                            Dim Empty_Fill As SolidBrush
+                            Empty_Fill = New SolidBrush(Color.FromArgb(30, 30, 30))
+                            e.Graphics.FillRectangle(Empty_Fill, rect)
                         End If
                     Next x
                 End If
@@ -390,8 +381,7 @@ Public Class statistics
         Dim fg As SolidBrush
         Dim rect As Rectangle
         Dim rect1 As Rectangle
-        Dim c As Short
-        Dim a As Short
+        Dim Market_Total As Short
         Dim Y As Short
 
         fnt = New Font("Courier New", 9.75!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
@@ -399,8 +389,7 @@ Public Class statistics
         fb = New SolidBrush(Color.FromArgb(64, 64, 64))
         rect = New Rectangle
         rect1 = New Rectangle
-        c = 0
-        a = All_Sectors_Total()
+        Market_Total = All_Sectors_Total()
         rect.X = X_Start + 20
         rect.Width = 120
         rect1.X = rect.X + rect.Width
@@ -415,13 +404,13 @@ Public Class statistics
                 rect1.Y = ((Row_Height + 1) * i) + Y_Start
                 If Companies(i).blnIS_Bankrupt Then
                     e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / Comps_Sector_Total(Companies(i).strSector)), 1), fnt, Brushes.Red, rect.X, Y)
-                    e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / a), 1), fnt, Brushes.Red, rect1.X, Y)
+                    e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / Market_Total), 1), fnt, Brushes.Red, rect1.X, Y)
                 ElseIf Leaders_Sector() Then
                     e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / Comps_Sector_Total(Companies(i).strSector)), 1), fnt, Brushes.Red, rect.X, Y)
-                    e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / a), 1), fnt, Brushes.Red, rect1.X, Y)
+                    e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / Market_Total), 1), fnt, Brushes.Red, rect1.X, Y)
                 Else
                     e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / Comps_Sector_Total(Companies(i).strSector)), 1), fnt, Brushes.Navy, rect.X, Y)
-                    e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / a), 1), fnt, Brushes.Navy, rect1.X, Y)
+                    e.Graphics.DrawString(FormatPercent((Companies(i).intAssets / Market_Total), 1), fnt, Brushes.Navy, rect1.X, Y)
                 End If
             Else
                 Y = ((Row_Height + 1) * (i + 1)) + Y_Start
@@ -447,11 +436,9 @@ Public Class statistics
         Dim rect3 As Rectangle
         Dim rect4 As Rectangle
         Dim rect5 As Rectangle
-        Dim AFF_Index(40) As Short
-        Dim AFF_Value(40) As Short
-        Dim CC As Short
-        Dim Fracture_Line As Boolean
-        Dim Fracture_Zone As Double
+        Dim Best_Score As Short
+        Dim Alternate_Row As Boolean
+        Dim Runner_Up_Ratio As Double
         Dim Rect_Score As Rectangle
         Dim Y As Short
 
@@ -459,10 +446,10 @@ Public Class statistics
         brush1 = New SolidBrush(Color.FromArgb(80, 80, 80))
         fb = New SolidBrush(Color.FromArgb(64, 64, 64))
         Rect_Score = New Rectangle
-        ' CC is the best total, and anything at or above 95% of it counts as a runner-up. A best
+        ' Best_Score is the best total, and anything at or above 95% of it counts as a runner-up. A best
         ' of 2000 turns every total of 1900 or more yellow.
-        CC = Total_Highest_Score()
-        Fracture_Zone = 0.95
+        Best_Score = Total_Highest_Score()
+        Runner_Up_Ratio = 0.95
         rect = New Rectangle
         rect1 = New Rectangle
         rect2 = New Rectangle
@@ -500,19 +487,19 @@ Public Class statistics
                 Aff_Score = Score_Affiliation()
                 Total_Score = Aff_Score + Companies(i).intAssets
                 Y = ((Row_Height + 1) * i) + Y_Start
-                ' Fracture_Line alternates the row background between two greys.
-                If Fracture_Line Then
+                ' Alternate_Row alternates the row background between two greys.
+                If Alternate_Row Then
                     e.Graphics.FillRectangle(brush1, X_Start, Y, Rect_Score.Left + Rect_Score.Width - X_Start, Row_Height)
-                    Fracture_Line = False
+                    Alternate_Row = False
                 Else
                     e.Graphics.FillRectangle(fb, X_Start, Y, Rect_Score.Left + Rect_Score.Width - X_Start, Row_Height)
-                    Fracture_Line = True
+                    Alternate_Row = True
                 End If
                 ' Total_Highest_Score saves and restores i, so calling it inside this loop does
                 ' not move the row.
                 If Total_Score = Total_Highest_Score() Then
                     Color_Score = Brushes.DodgerBlue
-                ElseIf Total_Score >= CC * Fracture_Zone Then
+                ElseIf Total_Score >= Best_Score * Runner_Up_Ratio Then
                     Color_Score = Brushes.Yellow
                 Else
                     Color_Score = Brushes.White
@@ -729,34 +716,33 @@ Public Class statistics
     ''' other companies' views of the funder. It also lowers the target's view of the funder and may
     ''' trigger one retaliation.
     ''' </summary>
-    Function Generate_Dynamic_Missions(Optional ByVal strFunding_Company As String = "", Optional ByVal strTarget_Company As String = "", Optional ByVal blnInner_Call As Boolean = False, Optional ByVal idxave As Short = 0) As Boolean
+    Function Generate_Dynamic_Missions(Optional ByVal strFunding_Company As String = "", Optional ByVal strTarget_Company As String = "", Optional ByVal blnInner_Call As Boolean = False, Optional ByVal idxBatch As Short = 0) As Boolean
         Dim blnFunded_Company_Found As Boolean
         Dim blnTarget_Company_Found As Boolean
         Dim Dice As Double
-        Dim Dynamic_Fix As Double
+        Dim Neutral_Distance As Double
         Dim LC1 As Short
-        Dim dblTotal_Assets As Double
+        Dim dblRunning_Share As Double
         Dim cnt_Active_Companies As Short
         Dim idxFunded_By As Short
         Dim idxTarget_Company As Short
         Dim idxCandidate As Short
-        Dim Total_Market_Losses As Short
+        Dim Affiliation_Step As Short
         Dim AFF_Value As Double
         Dim Company_Loss As Short
-        Dim blnPlayer_Retaliation_Happened As Boolean
-        Dim Taker_Aff_Value As Double
-        Dim cnt_1 As Short
+        Dim blnRetaliation_Happened As Boolean
+        Dim cnt_Retaliation_Passes As Short
         Dim Total_Assets As Short
-        Dim Retals As Short
+        Dim idxOrdered As Short
         Dim sctUser_Missions_As_GSM As sctUser_Missions
-        Dim Cnter As Short
-        Dim ALG_Retal_Trigger_zn As Short
+        Dim cnt_Sector_Peers As Short
+        Dim Sector_Target_Tries As Short
         ' Dice is the percentage point used for the asset-weighted funder draw below.
         Dice = RandomNumber.Generate(0, 99.97D, 4)
         Generate_Dynamic_Missions = False
         ' This is the number of same-sector target draws before falling back to any company. 20
         ' records give 4 draws.
-        ALG_Retal_Trigger_zn = intData_Companies_Records / 5
+        Sector_Target_Tries = intData_Companies_Records / 5
         ' Calls past the batch limit, retaliations included, do nothing.
         If generate_missions < CInt(cmbMissions.Text) Then
             If Not blnLast_Was_Inner_Call Then
@@ -802,8 +788,8 @@ Public Class statistics
                                     ' becomes the funder. Assets of 300 and 100 give running
                                     ' shares of 75 and 100, so a Dice of 80 picks the second
                                     ' company.
-                                    dblTotal_Assets += (Companies(i).intAssets / Total_Assets) * 100
-                                    If dblTotal_Assets >= Dice Then
+                                    dblRunning_Share += (Companies(i).intAssets / Total_Assets) * 100
+                                    If dblRunning_Share >= Dice Then
                                         If Not Companies(i).blnIS_Bankrupt Then
                                             blnFunded_Company_Found = True
                                             idxFunded_By = i
@@ -834,7 +820,7 @@ Public Class statistics
                     ' And binds tighter than Or. The loop ends when the tries run out, or when a
                     ' target other than the funder has been found. Each try keeps a random slot
                     ' only if it is solvent and shares the funder's sector.
-                    Do Until ALG_Retal_Trigger_zn <= 0 Or blnTarget_Company_Found And Not idxCandidate = idxFunded_By
+                    Do Until Sector_Target_Tries <= 0 Or blnTarget_Company_Found And Not idxCandidate = idxFunded_By
                         idxCandidate = RandomNumber.Generate(0, intData_Companies_Actual_Records - 1, 0)
                         If idxCandidate <> idxFunded_By Then
                             If Companies(idxCandidate).strSector <> "" Then
@@ -848,7 +834,7 @@ Public Class statistics
                                 End If
                             End If
                         End If
-                        ALG_Retal_Trigger_zn -= 1
+                        Sector_Target_Tries -= 1
                     Loop
                     If Not blnTarget_Company_Found Then
                         ' This fallback takes any named, solvent company whose name differs from
@@ -870,31 +856,28 @@ Public Class statistics
 500:                If Companies(idxFunded_By).strSector = Companies(idxTarget_Company).strSector Then
                         Internal_Sector_Missions += 1
                     End If
-                    ' Both directions are read before anything changes. Dynamic_Fix measures how
+                    ' The funder's view is read before anything changes. Neutral_Distance measures how
                     ' far the funder's view of the target is from neutral 50, scaled to about
                     ' 0..1, so strong feeling either way gives a high mission level. A view of 20
                     ' gives (30 + 1) / 50 = 0.62 and a level of 0.62 * 18 + 1, about 12. A view of
                     ' 99 or of 1 gives level 19, and exactly 50 gives level 1.
                     AFF_Value = AFF(idxFunded_By + 1, idxTarget_Company + 1)
-                    Taker_Aff_Value = AFF(idxTarget_Company + 1, idxFunded_By + 1)
                     If AFF_Value = 50 Then
-                        Dynamic_Fix = 0
+                        Neutral_Distance = 0
                     ElseIf AFF_Value < 50 Then
-                        Dynamic_Fix = (-1 * (AFF_Value - 50) + 1) / 50
+                        Neutral_Distance = (-1 * (AFF_Value - 50) + 1) / 50
                     Else
-                        Dynamic_Fix = ((AFF_Value - 50) + 1) / 50
+                        Neutral_Distance = ((AFF_Value - 50) + 1) / 50
                     End If
-                    AFF_Value = (100 - AFF_Value) / 100
-                    Taker_Aff_Value = (100 - Taker_Aff_Value) / 100
                     ' When this roll is 10 or less, the level is drawn at random from 1 to 19
                     ' instead.
                     If RandomNumber.Generate(0, 100, 0) <= 10 Then
                         sctUser_Missions_As_GSM.intMission_Level = RandomNumber.Generate(1, 19, 0)
                     Else
-                        sctUser_Missions_As_GSM.intMission_Level = (Dynamic_Fix * 18) + 1
+                        sctUser_Missions_As_GSM.intMission_Level = (Neutral_Distance * 18) + 1
                     End If
                     sctUser_Missions_As_GSM.intTarget_Market_Loss = intMarket_Loss(sctUser_Missions_As_GSM.intMission_Level)
-                    Dim Ordered_Taker_Aff_1(40) As Short
+                    Dim Ordered_Taker_Aff_Value(40) As Short
                     Dim Ordered_Taker_Aff_idx(40) As Short
                     ' 12% of 200 assets is a loss of 24.
                     Company_Loss = CShort((sctUser_Missions_As_GSM.intTarget_Market_Loss / 100) * Companies(idxTarget_Company).intAssets)
@@ -916,25 +899,25 @@ Public Class statistics
                             If Not Companies(i).blnIS_Bankrupt Then
                                 If Companies(i).strName <> Companies(idxTarget_Company).strName Then
                                     If Companies(i).strSector = Companies(idxTarget_Company).strSector Then
-                                        Cnter += 1
+                                        cnt_Sector_Peers += 1
                                     End If
                                 End If
                             End If
                         Loop While Nav_Companies("next")
                     End If
-                    If Cnter > 0 Then
-                        Dim Sln_Total As Short
+                    If cnt_Sector_Peers > 0 Then
+                        Dim Peer_Share As Short
                         ' The loss is split evenly and each share is rounded, so the total handed
                         ' out can differ slightly from the loss. A loss of 24 among 3 peers gives
                         ' 8 each, and 25 among 2 gives 12.5 each, which rounds to 12. Each gain
                         ' stops at 999.
-                        Sln_Total = Company_Loss / Cnter
+                        Peer_Share = Company_Loss / cnt_Sector_Peers
                         If Nav_Companies("first") Then
                             Do
                                 If Not Companies(i).blnIS_Bankrupt Then
                                     If Companies(i).strName <> Companies(idxTarget_Company).strName Then
                                         If Companies(i).strSector = Companies(idxTarget_Company).strSector Then
-                                            Companies(i).intAssets += Sln_Total
+                                            Companies(i).intAssets += Peer_Share
                                             If Companies(i).intAssets > 999 Then
                                                 Companies(i).intAssets = 999
                                             End If
@@ -947,9 +930,9 @@ Public Class statistics
                     ' This is the drop in the target's view of the funder, from the mission level
                     ' and the company count, capped at 20. Level 5 with 4 records gives 5 / 19 *
                     ' 12 + 1, about 4. Level 19 with 10 records gives 31, which is capped to 20.
-                    Total_Market_Losses = sctUser_Missions_As_GSM.intMission_Level / 19 * (intData_Companies_Records * 3) + 1
-                    If Total_Market_Losses > 20 Then
-                        Total_Market_Losses = 20
+                    Affiliation_Step = sctUser_Missions_As_GSM.intMission_Level / 19 * (intData_Companies_Records * 3) + 1
+                    If Affiliation_Step > 20 Then
+                        Affiliation_Step = 20
                     End If
                     ' Cross-shifts: each company's view of the funder moves with how it sees the
                     ' target. Friends of the target cool on the funder: -3 for 80 to 89, -2 for 70
@@ -1010,58 +993,58 @@ Public Class statistics
                     ' below, so retaliation candidates are ranked by the views held before this
                     ' mission. The index array records which company each value came from.
                     For LC1 = 0 To 39
-                        Ordered_Taker_Aff_1(LC1) = AFF(idxTarget_Company + 1, LC1 + 1)
+                        Ordered_Taker_Aff_Value(LC1) = AFF(idxTarget_Company + 1, LC1 + 1)
                         Ordered_Taker_Aff_idx(LC1) = LC1
                     Next
-                    AFF(idxTarget_Company + 1, idxFunded_By + 1) -= Total_Market_Losses
+                    AFF(idxTarget_Company + 1, idxFunded_By + 1) -= Affiliation_Step
                     If AFF(idxTarget_Company + 1, idxFunded_By + 1) < 1 Then
                         AFF(idxTarget_Company + 1, idxFunded_By + 1) = 1
                     End If
                     ' When the roll is 67 or less and retaliations are on, one ally of the target
                     ' may strike back at the funder.
                     If RandomNumber.Generate(0, 100, 0) <= 67 AndAlso chkRetaliations.Checked Then
-                        Sort_Numbers(Ordered_Taker_Aff_1, Ordered_Taker_Aff_idx, False)
+                        Sort_Numbers(Ordered_Taker_Aff_Value, Ordered_Taker_Aff_idx, False)
                         Do
-                            cnt_1 += 1
+                            cnt_Retaliation_Passes += 1
                             ' Each pass starts at a random position and raises it before use, so
                             ' the first slot checked is 2 to 31 and the scan runs up to slot 40.
                             ' Up to 10 passes are made, stopping once a retaliation happens.
-                            Retals = RandomNumber.Generate(1, 30, 0)
+                            idxOrdered = RandomNumber.Generate(1, 30, 0)
                             Do
-                                Retals += 1
-                                If Ordered_Taker_Aff_1(Retals) >= 50 Then
+                                idxOrdered += 1
+                                If Ordered_Taker_Aff_Value(idxOrdered) >= 50 Then
                                     ' An ally must regard the target at 50 or more, be a loaded
                                     ' slot, be neither the funder nor the target, and be in a
                                     ' different sector from the target.
-                                    If Ordered_Taker_Aff_idx(Retals) < intData_Companies_Records Then
-                                        If Companies(Ordered_Taker_Aff_idx(Retals)).strName <> sctUser_Missions_As_GSM.strFunded_By And Companies(Ordered_Taker_Aff_idx(Retals)).strName <> sctUser_Missions_As_GSM.strTarget_Company Then
-                                            If Companies(Ordered_Taker_Aff_idx(Retals)).strSector <> Companies(idxTarget_Company).strSector Then
+                                    If Ordered_Taker_Aff_idx(idxOrdered) < intData_Companies_Records Then
+                                        If Companies(Ordered_Taker_Aff_idx(idxOrdered)).strName <> sctUser_Missions_As_GSM.strFunded_By And Companies(Ordered_Taker_Aff_idx(idxOrdered)).strName <> sctUser_Missions_As_GSM.strTarget_Company Then
+                                            If Companies(Ordered_Taker_Aff_idx(idxOrdered)).strSector <> Companies(idxTarget_Company).strSector Then
                                                 ' The ally funds a mission against the funder,
                                                 ' flagged as an inner call. When the call returns
                                                 ' True, the target's view of the ally rises by the
-                                                ' market-loss step, or by 3 for level 0 or 50, up to
+                                                ' affiliation step, or by 3 for level 0 or 50, up to
                                                 ' 99.
-                                                If Generate_Dynamic_Missions(Companies(Ordered_Taker_Aff_idx(Retals)).strName, sctUser_Missions_As_GSM.strFunded_By, True, 0) Then
+                                                If Generate_Dynamic_Missions(Companies(Ordered_Taker_Aff_idx(idxOrdered)).strName, sctUser_Missions_As_GSM.strFunded_By, True, 0) Then
                                                     ' sctUser_Missions_As_GSM is local, so it still
                                                     ' holds this mission's level and names after the
                                                     ' nested call.
                                                     If sctUser_Missions_As_GSM.intMission_Level <> 50 And sctUser_Missions_As_GSM.intMission_Level <> 0 Then
-                                                        AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(Retals) + 1) += Total_Market_Losses
+                                                        AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(idxOrdered) + 1) += Affiliation_Step
                                                     Else
-                                                        AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(Retals) + 1) += 3
+                                                        AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(idxOrdered) + 1) += 3
                                                     End If
-                                                    If AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(Retals) + 1) >= 99 Then
-                                                        AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(Retals) + 1) = 99
+                                                    If AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(idxOrdered) + 1) >= 99 Then
+                                                        AFF(idxTarget_Company + 1, Ordered_Taker_Aff_idx(idxOrdered) + 1) = 99
                                                     End If
                                                     Total_Retaliations += 1
-                                                    blnPlayer_Retaliation_Happened = True
+                                                    blnRetaliation_Happened = True
                                                 End If
                                             End If
                                         End If
                                     End If
                                 End If
-                            Loop While Retals <> 40 And Not blnPlayer_Retaliation_Happened
-                        Loop While Not blnPlayer_Retaliation_Happened And cnt_1 <> 10
+                            Loop While idxOrdered <> 40 And Not blnRetaliation_Happened
+                        Loop While Not blnRetaliation_Happened And cnt_Retaliation_Passes <> 10
                     End If
                     ' Both counters also advance for retaliation missions.
                     generate_missions += 1
@@ -1270,7 +1253,7 @@ Public Class statistics
         Dim Affiliations_Index_4 As Short
         Dim Affiliations_Index_5 As Short
         Dim Affiliations_Index_6 As Short
-        Dim Refinement_Count As Short
+        Dim Extra_Member_Count As Short
         Dim Group As Short
         Dim c1 As Short
         Dim c2 As Short
@@ -1289,29 +1272,29 @@ Public Class statistics
         For c1 = 0 To 39
             For c2 = (c1 + 1) To 39
                 If Connection(c1, c2) Then
-                    Refinement_Count = 0
+                    Extra_Member_Count = 0
                     For c3 = c2 + 1 To 39
                         If Companies(c1).strName <> Companies(c3).strName Then
                             If Companies(c2).strName <> Companies(c3).strName Then
                                 If Connection(c1, c3) And Connection(c2, c3) Then
-                                    If Refinement_Count = 0 Then
+                                    If Extra_Member_Count = 0 Then
                                         Affiliations_Index_1 = c3
-                                        Refinement_Count += 1
-                                    ElseIf Refinement_Count = 1 Then
+                                        Extra_Member_Count += 1
+                                    ElseIf Extra_Member_Count = 1 Then
                                         Affiliations_Index_2 = c3
-                                        Refinement_Count += 1
-                                    ElseIf Refinement_Count = 2 Then
+                                        Extra_Member_Count += 1
+                                    ElseIf Extra_Member_Count = 2 Then
                                         Affiliations_Index_3 = c3
-                                        Refinement_Count += 1
-                                    ElseIf Refinement_Count = 3 Then
+                                        Extra_Member_Count += 1
+                                    ElseIf Extra_Member_Count = 3 Then
                                         Affiliations_Index_4 = c3
-                                        Refinement_Count += 1
-                                    ElseIf Refinement_Count = 4 Then
+                                        Extra_Member_Count += 1
+                                    ElseIf Extra_Member_Count = 4 Then
                                         Affiliations_Index_5 = c3
-                                        Refinement_Count += 1
-                                    ElseIf Refinement_Count = 5 Then
+                                        Extra_Member_Count += 1
+                                    ElseIf Extra_Member_Count = 5 Then
                                         Affiliations_Index_6 = c3
-                                        Refinement_Count += 1
+                                        Extra_Member_Count += 1
                                     End If
                                 End If
                             End If
@@ -1321,22 +1304,22 @@ Public Class statistics
                     ' against one another. Fourth and later extras come after a doubled colon and
                     ' have no trailing colon; readers skip the empty field.
                     If Group < 120 Then
-                        If Refinement_Count = 1 Then
+                        If Extra_Member_Count = 1 Then
                             Groups(Group) = c1 & ":" & c2 & ":" & Affiliations_Index_1 & ":"
                             Group += 1
-                        ElseIf Refinement_Count = 2 Then
+                        ElseIf Extra_Member_Count = 2 Then
                             Groups(Group) = c1 & ":" & c2 & ":" & Affiliations_Index_1 & ":" & Affiliations_Index_2 & ":"
                             Group += 1
-                        ElseIf Refinement_Count = 3 Then
+                        ElseIf Extra_Member_Count = 3 Then
                             Groups(Group) = c1 & ":" & c2 & ":" & Affiliations_Index_1 & ":" & Affiliations_Index_2 & ":" & Affiliations_Index_3 & ":"
                             Group += 1
-                        ElseIf Refinement_Count = 4 Then
+                        ElseIf Extra_Member_Count = 4 Then
                             Groups(Group) = c1 & ":" & c2 & ":" & Affiliations_Index_1 & ":" & Affiliations_Index_2 & ":" & Affiliations_Index_3 & "::" & Affiliations_Index_4
                             Group += 1
-                        ElseIf Refinement_Count = 5 Then
+                        ElseIf Extra_Member_Count = 5 Then
                             Groups(Group) = c1 & ":" & c2 & ":" & Affiliations_Index_1 & ":" & Affiliations_Index_2 & ":" & Affiliations_Index_3 & "::" & Affiliations_Index_4 & ":" & Affiliations_Index_5
                             Group += 1
-                        ElseIf Refinement_Count = 6 Then
+                        ElseIf Extra_Member_Count = 6 Then
                             Groups(Group) = c1 & ":" & c2 & ":" & Affiliations_Index_1 & ":" & Affiliations_Index_2 & ":" & Affiliations_Index_3 & "::" & Affiliations_Index_4 & ":" & Affiliations_Index_5 & ":" & Affiliations_Index_6
                             Group += 1
                         End If
@@ -1364,24 +1347,24 @@ Public Class statistics
     ''' 80 and 60 give 70.
     ''' </summary>
     Private Function Membership_Affiliation_Color(ByRef Members As System.Array, ByVal idxMembers As Short) As Color
-        Dim Totee As Short
-        Dim GAP_Total As Short
-        Dim GAP_Count As Short
+        Dim Average_View As Short
+        Dim View_Total As Short
+        Dim View_Count As Short
         Dim Member_A As Short
         Member_A = idxMembers
         For idxMembers = 0 To Members.GetLength(0) - 1
             If idxMembers <> Member_A Then
                 If Members(idxMembers) <> "" Then
-                    GAP_Count += 1
-                    GAP_Total += AFF(Members(Member_A) + 1, Members(idxMembers) + 1)
+                    View_Count += 1
+                    View_Total += AFF(Members(Member_A) + 1, Members(idxMembers) + 1)
                 End If
             End If
         Next
         ' A group with only one listed member gives 0 / 0, which cannot be converted to Short, so
         ' the Catch uses neutral 50 instead.
         Try
-            Totee = GAP_Total / GAP_Count
-            Membership_Affiliation_Color = Affiliation_Color(Totee)
+            Average_View = View_Total / View_Count
+            Membership_Affiliation_Color = Affiliation_Color(Average_View)
         Catch
             Membership_Affiliation_Color = Affiliation_Color(CShort(50))
         End Try
@@ -1392,31 +1375,31 @@ Public Class statistics
     ''' Moves i while summing, so i is saved and restored for callers that loop over it.
     ''' </summary>
     Private Function Comps_Sector_Total(ByVal strSector As String) As Short
-        Dim Dirty_Little_Secret As Short
-        Dim M_O As Short
-        M_O = i
+        Dim Sector_Total As Short
+        Dim Saved_i As Short
+        Saved_i = i
         For i = 0 To Companies.GetLength(0) - 2
             If Companies(i).blnActive_Record Then
                 If Companies(i).strSector = strSector Then
-                    Dirty_Little_Secret += Companies(i).intAssets
+                    Sector_Total += Companies(i).intAssets
                 End If
             End If
         Next
-        i = M_O
-        Return Dirty_Little_Secret
+        i = Saved_i
+        Return Sector_Total
     End Function
 
     Private Function All_Sectors_Total() As Short
-        Dim Dirty_Little_Secret As Short
-        Dim M_O As Short
-        M_O = i
+        Dim Market_Total As Short
+        Dim Saved_i As Short
+        Saved_i = i
         For i = 0 To Companies.GetLength(0) - 2
             If Companies(i).blnActive_Record Then
-                Dirty_Little_Secret += Companies(i).intAssets
+                Market_Total += Companies(i).intAssets
             End If
         Next
-        i = M_O
-        Return Dirty_Little_Secret
+        i = Saved_i
+        Return Market_Total
     End Function
 
     ''' <summary>
@@ -1424,23 +1407,23 @@ Public Class statistics
     ''' are all leaders.
     ''' </summary>
     Private Function Leaders_Sector() As Boolean
-        Dim Dirty_Little_Secret As Short
+        Dim Highest_Assets As Short
         Dim Leader As Boolean
-        Dim M_O As Short
-        M_O = i
+        Dim Saved_i As Short
+        Saved_i = i
         For i = 0 To Companies.GetLength(0) - 2
             If Companies(i).blnActive_Record Then
-                If Companies(M_O).strSector = Companies(i).strSector Then
-                    If Companies(i).intAssets > Dirty_Little_Secret Then
-                        Dirty_Little_Secret = Companies(i).intAssets
+                If Companies(Saved_i).strSector = Companies(i).strSector Then
+                    If Companies(i).intAssets > Highest_Assets Then
+                        Highest_Assets = Companies(i).intAssets
                     End If
                 End If
             End If
         Next
-        If Companies(M_O).intAssets = Dirty_Little_Secret Then
+        If Companies(Saved_i).intAssets = Highest_Assets Then
             Leader = True
         End If
-        i = M_O
+        i = Saved_i
         Return Leader
     End Function
 
@@ -1572,15 +1555,15 @@ Public Class statistics
     Private Function Total_Highest_Score() As Short
         Dim Highest_Score As Short
         Dim aff_score As Short
-        Dim M_O As Short
-        M_O = i
+        Dim Saved_i As Short
+        Saved_i = i
         For i = 0 To Companies.GetLength(0) - 2
             aff_score = Score_Affiliation()
             If aff_score + Companies(i).intAssets > Highest_Score Then
                 Highest_Score = aff_score + Companies(i).intAssets
             End If
         Next
-        i = M_O
+        i = Saved_i
         Return Highest_Score
     End Function
 
