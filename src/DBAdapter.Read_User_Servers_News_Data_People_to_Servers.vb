@@ -274,9 +274,9 @@ Partial Public Module DBAdapter
                         ' non-blank line takes one slot.
                         Data_Computers(idxData_Computers).blnActive_Record = True
                         idxData_Computers += 1
-                        intData_Computer_Records += 1
+                        intData_Computers_Records += 1
                         intData_Computers_Actual_Records += 1
-                        idxCurrent = intData_Computer_Records
+                        idxCurrent = intData_Computers_Records
                     Catch
                         srdData_Computers.Close()
                         Return False

@@ -93,7 +93,7 @@ Module GDM
     Public intData_People_Actual_Records As Short
 
     Public idxData_Computers As Short
-        Public intData_Computer_Records As Short
+        Public intData_Computers_Records As Short
     Public intData_Computers_Actual_Records As Short
 
     Public idxData_Servers As Short

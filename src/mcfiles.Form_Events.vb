@@ -284,13 +284,13 @@ Partial Public Class mcfiles
         End If
     End Sub
 
-    Private Sub btnWordwarp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWordwarp.Click
+    Private Sub btnWordwrap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWordwrap.Click
         If txtFile_Data.WordWrap = True Then
             txtFile_Data.WordWrap = False
-            btnWordwarp.Text = "Wordwrap Disabled"
+            btnWordwrap.Text = "Wordwrap Disabled"
         Else
             txtFile_Data.WordWrap = True
-            btnWordwarp.Text = "Wordwrap Enabled"
+            btnWordwrap.Text = "Wordwrap Enabled"
         End If
     End Sub
 

@@ -100,7 +100,7 @@ Partial Class mcfiles
         Me.btnSave_File_Data = New System.Windows.Forms.MenuItem
         Me.btnCancel_Add_File_Data = New System.Windows.Forms.MenuItem
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
-        Me.btnWordwarp = New System.Windows.Forms.MenuItem
+        Me.btnWordwrap = New System.Windows.Forms.MenuItem
         Me.btnSort_Filedata = New System.Windows.Forms.MenuItem
         Me.btnFormat_Data = New System.Windows.Forms.MenuItem
         Me.btnRemaining_Characters = New System.Windows.Forms.MenuItem
@@ -1182,7 +1182,7 @@ Partial Class mcfiles
         'btnFile_Data_Options
         '
         Me.btnFile_Data_Options.Index = 1
-        Me.btnFile_Data_Options.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.btnSave_File_Data, Me.btnCancel_Add_File_Data, Me.MenuItem3, Me.btnWordwarp, Me.btnSort_Filedata, Me.btnSort_and_Remove, Me.btnFormat_Data})
+        Me.btnFile_Data_Options.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.btnSave_File_Data, Me.btnCancel_Add_File_Data, Me.MenuItem3, Me.btnWordwrap, Me.btnSort_Filedata, Me.btnSort_and_Remove, Me.btnFormat_Data})
         Me.btnFile_Data_Options.Text = "File Data Options"
         Me.btnFile_Data_Options.Visible = False
         '
@@ -1201,10 +1201,10 @@ Partial Class mcfiles
         Me.MenuItem3.Index = 2
         Me.MenuItem3.Text = "-"
         '
-        'btnWordwarp
+        'btnWordwrap
         '
-        Me.btnWordwarp.Index = 3
-        Me.btnWordwarp.Text = "Wordwrap Enabled"
+        Me.btnWordwrap.Index = 3
+        Me.btnWordwrap.Text = "Wordwrap Enabled"
         '
         'btnSort_Filedata
         '

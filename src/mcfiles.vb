@@ -85,7 +85,7 @@ Partial Public Class mcfiles
     Friend WithEvents btnSort_Filedata As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
     Friend WithEvents btnFile_Data_Options As System.Windows.Forms.MenuItem
-    Friend WithEvents btnWordwarp As System.Windows.Forms.MenuItem
+    Friend WithEvents btnWordwrap As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents btnImport_External As System.Windows.Forms.MenuItem
     Friend WithEvents OpenFiles As System.Windows.Forms.OpenFileDialog

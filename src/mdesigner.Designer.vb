@@ -56,7 +56,7 @@ Partial Public Class mdesigner
         Me.btnGenerate_Dialog = New System.Windows.Forms.Button
         Me.lblDialog = New System.Windows.Forms.Label
         Me.Details_Box = New System.Windows.Forms.GroupBox
-        Me.lstRealiation_Mission = New System.Windows.Forms.ComboBox
+        Me.lstRetaliation_Mission = New System.Windows.Forms.ComboBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.lstContinued_Mission = New System.Windows.Forms.ComboBox
         Me.Label4 = New System.Windows.Forms.Label
@@ -641,7 +641,7 @@ Partial Public Class mdesigner
         'Details_Box
         '
         Me.Details_Box.BackColor = System.Drawing.Color.FromArgb(CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer))
-        Me.Details_Box.Controls.AddRange(New System.Windows.Forms.Control() {Me.lstRealiation_Mission, Me.Label5, Me.lstContinued_Mission, Me.Label4, Me.lblMission_Pays, Me.Payment, Me.Label33, Me.btnDeadline, Me.Player_Trust, Me.lblPlayer_Trust, Me.Label36, Me.Label31, Me.Label30, Me.Label28, Me.txtMission_Title, Me.lstCompleted})
+        Me.Details_Box.Controls.AddRange(New System.Windows.Forms.Control() {Me.lstRetaliation_Mission, Me.Label5, Me.lstContinued_Mission, Me.Label4, Me.lblMission_Pays, Me.Payment, Me.Label33, Me.btnDeadline, Me.Player_Trust, Me.lblPlayer_Trust, Me.Label36, Me.Label31, Me.Label30, Me.Label28, Me.txtMission_Title, Me.lstCompleted})
         Me.Details_Box.Font = New System.Drawing.Font("Verdana", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Details_Box.ForeColor = System.Drawing.Color.Navy
         Me.Details_Box.Location = New System.Drawing.Point(8, 131)
@@ -651,18 +651,18 @@ Partial Public Class mdesigner
         Me.Details_Box.TabStop = False
         Me.Details_Box.Text = "Mission Details"
         '
-        'lstRealiation_Mission
+        'lstRetaliation_Mission
         '
-        Me.lstRealiation_Mission.BackColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.lstRealiation_Mission.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.lstRealiation_Mission.Enabled = False
-        Me.lstRealiation_Mission.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lstRealiation_Mission.ForeColor = System.Drawing.Color.WhiteSmoke
-        Me.lstRealiation_Mission.Location = New System.Drawing.Point(416, 132)
-        Me.lstRealiation_Mission.MaxDropDownItems = 25
-        Me.lstRealiation_Mission.Name = "lstRealiation_Mission"
-        Me.lstRealiation_Mission.Size = New System.Drawing.Size(336, 24)
-        Me.lstRealiation_Mission.TabIndex = 15
+        Me.lstRetaliation_Mission.BackColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.lstRetaliation_Mission.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.lstRetaliation_Mission.Enabled = False
+        Me.lstRetaliation_Mission.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lstRetaliation_Mission.ForeColor = System.Drawing.Color.WhiteSmoke
+        Me.lstRetaliation_Mission.Location = New System.Drawing.Point(416, 132)
+        Me.lstRetaliation_Mission.MaxDropDownItems = 25
+        Me.lstRetaliation_Mission.Name = "lstRetaliation_Mission"
+        Me.lstRetaliation_Mission.Size = New System.Drawing.Size(336, 24)
+        Me.lstRetaliation_Mission.TabIndex = 15
         '
         'Label5
         '

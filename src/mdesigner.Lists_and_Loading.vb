@@ -352,8 +352,8 @@ Partial Public Class mdesigner
         Dim blnSelected As Boolean
         Dim intCtr As Short
 
-        lstRealiation_Mission.Items.Clear()
-        lstRealiation_Mission.Items.Add("")
+        lstRetaliation_Mission.Items.Clear()
+        lstRetaliation_Mission.Items.Add("")
 
         intCtr += 1
 
@@ -370,24 +370,24 @@ Partial Public Class mdesigner
                         If blnSelected = False Then intCtr += 1
                     End If
 
-                    lstRealiation_Mission.Items.Add(Data_Missions(idxData_Missions).strMission_Title)
+                    lstRetaliation_Mission.Items.Add(Data_Missions(idxData_Missions).strMission_Title)
 
                 End If
             Loop Until Nav.db_Data_Missions("next") = False
         End If
 
         If blnSelected = True Then
-            lstRealiation_Mission.SelectedIndex = intCtr
+            lstRetaliation_Mission.SelectedIndex = intCtr
         ElseIf strSelect_Item <> "" Then
             MessageBox.Show("Retaliation Mission " & strSelect_Item & " could not be found.")
-            lstRealiation_Mission.Text = ""
-            lstRealiation_Mission.SelectedIndex = -1
+            lstRetaliation_Mission.Text = ""
+            lstRetaliation_Mission.SelectedIndex = -1
         End If
 
-        If lstRealiation_Mission.Items.Count = 1 Then
-            lstRealiation_Mission.Enabled = False
+        If lstRetaliation_Mission.Items.Count = 1 Then
+            lstRetaliation_Mission.Enabled = False
         Else
-            lstRealiation_Mission.Enabled = True
+            lstRetaliation_Mission.Enabled = True
         End If
 
     End Sub

@@ -182,7 +182,7 @@ Partial Public Class mdesigner
                     End If
 
                     .strContinued_Mission = lstContinued_Mission.Text.Trim
-                    .strRetaliation_Mission = lstRealiation_Mission.Text.Trim
+                    .strRetaliation_Mission = lstRetaliation_Mission.Text.Trim
 
 
                     .strBriefing = GDM.Multiline_Converter.Converter(strBriefing, True, False)

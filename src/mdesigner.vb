@@ -60,7 +60,7 @@ Partial Public Class mdesigner
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents lstContinued_Mission As System.Windows.Forms.ComboBox
-    Friend WithEvents lstRealiation_Mission As System.Windows.Forms.ComboBox
+    Friend WithEvents lstRetaliation_Mission As System.Windows.Forms.ComboBox
     Friend WithEvents lblCapital_Loss As System.Windows.Forms.Label
     Friend WithEvents pnlKeys As System.Windows.Forms.Panel
     Friend WithEvents btnMission_Briefing As System.Windows.Forms.Button

@@ -24,7 +24,7 @@ Public Class mdsplash
     ''' This value goes to every RFE.Encrypt and RFE.Decrypt on the data file. Export and import
     ''' must use the same value or the lines will not read back.
     ''' </summary>
-    Const External_Data_Recurrions As String = "5"
+    Const External_Data_Recursions As String = "5"
 
     Const External_Data_Identifier = "[Street Hacker Mission Data]"
 
@@ -480,13 +480,13 @@ Public Class mdsplash
         idxVoided = 0 : idxVoided_Servers = 0
 
         ' The identifier line is written and read in plain text. Every later line goes through RFE
-        ' with External_Data_Recurrions.
+        ' with External_Data_Recursions.
         If Streamline = External_Data_Identifier Then
             ' Sections must come in the order the export writes them: companies, agents, servers,
             ' MC files, missions. Each reader returns with Streamline holding the next header,
             ' which the following If picks up. A section placed earlier than this order expects,
             ' and everything after it, is not read.
-            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
 
             If Streamline = Company_Header Then
                 If Not Import_Data_Companies(dbImports, Streamline) Then
@@ -554,7 +554,7 @@ Public Class mdsplash
         Dim intBasecount As Integer
 
         Do
-            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
 
             intBasecount = 1
 
@@ -709,7 +709,7 @@ Public Class mdsplash
         Dim intBasecount As Integer
 
         Do
-            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
 
             intBasecount = 1
 
@@ -771,7 +771,7 @@ Public Class mdsplash
         Dim intBasecount As Integer
 
         Do
-            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
 
             intBasecount = 1
 
@@ -875,7 +875,7 @@ Public Class mdsplash
         Dim idxMCFile As Short
 
         Do
-            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
 
             intBasecount = 1
 
@@ -923,7 +923,7 @@ Public Class mdsplash
                                 ' characters. The real body follows as "*" lines: the first is read
                                 ' here, so the tag check below sees the file's tag, and the Else
                                 ' branch below appends the rest. The marker must not stay in the data.
-                                If .strFile_Data = "[Long File Data]" Then .strFile_Data = Mid(RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions), 2, 999)
+                                If .strFile_Data = "[Long File Data]" Then .strFile_Data = Mid(RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions), 2, 999)
 
 
                                 ' Files whose program relation carries the 8-character tag of a
@@ -991,7 +991,7 @@ Public Class mdsplash
         Dim blnImport_Allowed As Boolean = True
 
         Do
-            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+            Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
 
             intBasecount = 1
 
@@ -1056,15 +1056,15 @@ Public Class mdsplash
                                 ' line, in this order. They are read without checking for "*" or
                                 ' section headers. Texts the export wrote as "[NULL]" become "",
                                 ' as the database reader reads them.
-                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
                                 .strBriefing = Replace(Streamline, "[NULL]", "")
-                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
                                 .strBroadcast_Successfull = Replace(Streamline, "[NULL]", "")
-                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
                                 .strBroadcast_Failure = Replace(Streamline, "[NULL]", "")
-                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
                                 .strEMail_Successfull = Replace(Streamline, "[NULL]", "")
-                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recurrions)
+                                Streamline = RFE.Decrypt(dbImports.ReadLine(), External_Data_Recursions)
                                 ' The loop test below sees this last text line. A failure e-mail
                                 ' text that begins with "//=" therefore ends the missions section.
                                 .strEMail_Failure = Replace(Streamline, "[NULL]", "")
@@ -1287,7 +1287,7 @@ Public Class mdsplash
             ' A header is written only with the first record, so a section with no records is left
             ' out of the file.
             If hasWritten_Header = False Then
-                dbExternal.WriteLine(RFE.Encrypt(Company_Header, External_Data_Recurrions))
+                dbExternal.WriteLine(RFE.Encrypt(Company_Header, External_Data_Recursions))
                 hasWritten_Header = True
             End If
 
@@ -1311,7 +1311,7 @@ Public Class mdsplash
                 Streamline &= Inflate.Inflate(.intAssets, 10, False, " "c)
             End With
 
-            dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+            dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
             idxSelected_Item += 1
         Loop
@@ -1327,7 +1327,7 @@ Public Class mdsplash
             ' find is passed over.
             If Search.db_Data_People(Data_Companies(idxData_Companies).strAgent1, False) Then
                 If hasWritten_Header = False Then
-                    dbExternal.WriteLine(RFE.Encrypt(Agent_Header, External_Data_Recurrions))
+                    dbExternal.WriteLine(RFE.Encrypt(Agent_Header, External_Data_Recursions))
                     hasWritten_Header = True
                 End If
 
@@ -1348,13 +1348,13 @@ Public Class mdsplash
                     Streamline &= .strEMail_Address
 
                 End With
-                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
             End If
 
             If Search.db_Data_People(Data_Companies(idxData_Companies).strAgent2, False) Then
                 If hasWritten_Header = False Then
-                    dbExternal.WriteLine(RFE.Encrypt(Agent_Header, External_Data_Recurrions))
+                    dbExternal.WriteLine(RFE.Encrypt(Agent_Header, External_Data_Recursions))
                     hasWritten_Header = True
                 End If
 
@@ -1373,13 +1373,13 @@ Public Class mdsplash
                     Streamline &= .strEMail_Address
 
                 End With
-                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
 
             End If
             If Search.db_Data_People(Data_Companies(idxData_Companies).strAgent3, False) Then
                 If hasWritten_Header = False Then
-                    dbExternal.WriteLine(RFE.Encrypt(Agent_Header, External_Data_Recurrions))
+                    dbExternal.WriteLine(RFE.Encrypt(Agent_Header, External_Data_Recursions))
                     hasWritten_Header = True
                 End If
 
@@ -1398,7 +1398,7 @@ Public Class mdsplash
                     Streamline &= .strEMail_Address
 
                 End With
-                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
             End If
 
@@ -1429,7 +1429,7 @@ Public Class mdsplash
                 ' importer compares with WAN IPs.
                 If Search.db_Data_Servers(strServers(x), False, True) Then
                     If hasWritten_Header = False Then
-                        dbExternal.WriteLine(RFE.Encrypt(Server_Header, External_Data_Recurrions))
+                        dbExternal.WriteLine(RFE.Encrypt(Server_Header, External_Data_Recursions))
                         hasWritten_Header = True
                     End If
 
@@ -1467,7 +1467,7 @@ Public Class mdsplash
 
                     End With
 
-                    dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                    dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                 End If
             Next x
@@ -1496,7 +1496,7 @@ Public Class mdsplash
                 Do
                     If Mid(Data_MCFiles(idxData_MCFiles).strProgram_Relations, 3, 8).ToLower = strCompany_Preset_Tag Then
                         If hasWritten_Header = False Then
-                            dbExternal.WriteLine(RFE.Encrypt(MCFILE_Header, External_Data_Recurrions))
+                            dbExternal.WriteLine(RFE.Encrypt(MCFILE_Header, External_Data_Recursions))
                             hasWritten_Header = True
                         End If
 
@@ -1516,19 +1516,19 @@ Public Class mdsplash
                             ' data column. The importer trims it back to empty.
                             If .strFile_Data = "" Then
                                 Streamline &= " "
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             ElseIf Len(.strFile_Data) <= 840 Then
 
                                 ' Up to 840 characters fit in the data column the importer reads.
                                 Streamline &= .strFile_Data
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             Else
                                 ' A longer body leaves only this marker in the column, and the
                                 ' body follows as "*" lines.
                                 Streamline &= "[Long File Data]"
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                                 ' A long body is cut into pieces of 999 characters. Each piece is
                                 ' written on its own line behind a "*", so the importer appends it
@@ -1539,7 +1539,7 @@ Public Class mdsplash
 
                                 Do
                                     Streamline = "*" & Mid(strRemaining_Data, 1, 999)
-                                    dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                    dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                                     If Len(strRemaining_Data) < 1000 Then
                                         Exit Do
@@ -1574,7 +1574,7 @@ Public Class mdsplash
                     ' exactly. The importer drops missions whose funder is a skipped company.
                     If Data_Missions(idxData_Missions).strFunded_By = Data_Companies(idxData_Companies).strName Then
                         If hasWritten_Header = False Then
-                            dbExternal.WriteLine(RFE.Encrypt(Mission_Header, External_Data_Recurrions))
+                            dbExternal.WriteLine(RFE.Encrypt(Mission_Header, External_Data_Recursions))
                             hasWritten_Header = True
                         End If
 
@@ -1602,38 +1602,38 @@ Public Class mdsplash
                             Streamline &= Inflate.Inflate(.strContinued_Mission, 60, False, " "c)
                             Streamline &= Inflate.Inflate(.strRetaliation_Mission, 60, False, " "c)
 
-                            dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                            dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             ' Texts of two characters or fewer are written as "[NULL]", so each of
                             ' the five text lines is non-empty.
                             If Len(.strBriefing) > 2 Then
-                                dbExternal.WriteLine(RFE.Encrypt(.strBriefing, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(.strBriefing, External_Data_Recursions))
                             Else
-                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recursions))
                             End If
 
                             If Len(.strBroadcast_Successfull) > 2 Then
-                                dbExternal.WriteLine(RFE.Encrypt(.strBroadcast_Successfull, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(.strBroadcast_Successfull, External_Data_Recursions))
                             Else
-                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recursions))
                             End If
 
                             If Len(.strBroadcast_Failure) > 2 Then
-                                dbExternal.WriteLine(RFE.Encrypt(.strBroadcast_Failure, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(.strBroadcast_Failure, External_Data_Recursions))
                             Else
-                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recursions))
                             End If
 
                             If Len(.strEMail_Successfull) > 2 Then
-                                dbExternal.WriteLine(RFE.Encrypt(.strEMail_Successfull, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(.strEMail_Successfull, External_Data_Recursions))
                             Else
-                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recursions))
                             End If
 
                             If Len(.strEMail_Failure) > 2 Then
-                                dbExternal.WriteLine(RFE.Encrypt(.strEMail_Failure, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(.strEMail_Failure, External_Data_Recursions))
                             Else
-                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt("[NULL]", External_Data_Recursions))
                             End If
 
                             ' Each used Tag slot becomes one "*" line: the tag padded to 5, then
@@ -1644,35 +1644,35 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion1, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal1, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag2 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag2, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion2, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal2, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag3 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag3, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion3, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal3, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag4 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag4, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion4, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal4, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag5 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag5, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion5, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal5, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
 
                             If .MCFiles.Tag6 <> "" Then
@@ -1680,35 +1680,35 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion6, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal6, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag7 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag7, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion7, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal7, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag8 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag8, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion8, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal8, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag9 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag9, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion9, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal9, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
                             If .MCFiles.Tag10 <> "" Then
                                 Streamline = "*" & Inflate.Inflate(.MCFiles.Tag10, 5, False, " "c)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion10, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal10, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
 
                             If .MCFiles.Tag11 <> "" Then
@@ -1716,7 +1716,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion11, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal11, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
                             End If
 
                             If .MCFiles.Tag12 <> "" Then
@@ -1724,7 +1724,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion12, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal12, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
 
@@ -1733,7 +1733,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion13, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal13, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
 
@@ -1742,7 +1742,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion14, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal14, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
 
@@ -1751,7 +1751,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion15, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal15, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
 
@@ -1760,7 +1760,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion16, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal16, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
 
@@ -1769,7 +1769,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion17, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal17, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
                             If .MCFiles.Tag18 <> "" Then
@@ -1777,7 +1777,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion18, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal18, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
                             If .MCFiles.Tag19 <> "" Then
@@ -1785,7 +1785,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion19, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal19, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
                             If .MCFiles.Tag20 <> "" Then
@@ -1793,7 +1793,7 @@ Public Class mdsplash
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Insertion20, 1)
                                 Streamline &= "):|:(" & PadRight.Pad(.MCFiles.Removal20, 1)
 
-                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recurrions))
+                                dbExternal.WriteLine(RFE.Encrypt(Streamline, External_Data_Recursions))
 
                             End If
 

@@ -280,7 +280,7 @@ Public Class MCFilesTests
             Assert.Matches("^cog hog[1-9]\d{4}$", frm.txtFile_Data.Text)
 
             Dim blnWrap As Boolean = frm.txtFile_Data.WordWrap
-            frm.btnWordwarp.PerformClick()
+            frm.btnWordwrap.PerformClick()
             Assert.NotEqual(blnWrap, frm.txtFile_Data.WordWrap)
 
             frm.btnCancel_Add_File_Data.PerformClick()

@@ -161,7 +161,7 @@ Public Class MissionDesignerTests
             Assert.Equal({"Zeta Labs", "Omega Bank"}, Items(frm.lstTarget_Company))
             frm.lstTarget_Company.SelectedItem = "Zeta Labs"
             Assert.Equal({"Zeta Main"}, Items(frm.lstTarget_Server))
-            Assert.Equal({"", "Zeta strikes back"}, Items(frm.lstRealiation_Mission))
+            Assert.Equal({"", "Zeta strikes back"}, Items(frm.lstRetaliation_Mission))
             ' Zeta Labs' four files, not Omega Bank's.
             Assert.Equal(4, frm.lstPool_Files.Items.Count)
 
