@@ -18,6 +18,9 @@ Public Module TestEnv
         For Each strFile As String In Directory.GetFiles(Path.Combine(strBase, "Database"))
             File.Copy(strFile, Path.Combine(strDir, Path.GetFileName(strFile)))
         Next
+        ' An exception in an event the message loop dispatches fails the test instead of opening
+        ' Mono's exception window, which nothing answers.
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
         Tools.Tools.Create_Reg_Key("Encryption", "1")
         Tools.Tools.Create_Reg_Key("MDFirst_Use", "1")
         GDM.RFE.Enabled = True
