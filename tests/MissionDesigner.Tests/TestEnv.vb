@@ -18,8 +18,8 @@ Public Module TestEnv
         For Each strFile As String In Directory.GetFiles(Path.Combine(strBase, "Database"))
             File.Copy(strFile, Path.Combine(strDir, Path.GetFileName(strFile)))
         Next
-        ' An exception in an event the message loop dispatches fails the test instead of opening
-        ' Mono's exception window, which nothing answers.
+        ' An exception in an event the message loop dispatches (a timer tick, a BeginInvoke) leaves
+        ' the modal loop and fails its own test, with no dialog left open for the next one.
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
         Tools.Tools.Create_Reg_Key("Encryption", "1")
         Tools.Tools.Create_Reg_Key("MDFirst_Use", "1")
